@@ -1,0 +1,53 @@
+Partial Class fmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuProgram As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 도구ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDB연결속성 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 도움말ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnu프로그램정보 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 사용자관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainerLog As System.Windows.Forms.SplitContainer
+    Friend WithEvents lblMessageStatus As System.Windows.Forms.Label
+    Friend WithEvents lblErrStatus As System.Windows.Forms.Label
+    Friend WithEvents lblReportStatus As System.Windows.Forms.Label
+    Friend WithEvents lstMessageLog As System.Windows.Forms.ListBox
+    Friend WithEvents lstErrLog As System.Windows.Forms.ListBox
+    Friend WithEvents 입출고관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 입고전표ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 출고전표ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 재고관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dt종합정보 As C1.Win.C1Command.C1DockingTab
+    Friend WithEvents dtp현장정보 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents dtp장비별품목지급집계 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents dtp사용자별품목지급집계 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents dtp보유카드발급현황 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents dtp품목재고현황 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents dtp사용자별카드발급현황 As C1.Win.C1Command.C1DockingTabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents fgrid현장정보 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents btnRefresh현장정보 As System.Windows.Forms.Button
+    Friend WithEvents fgrid장비별품목지급집계 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents btnResult장비별품목지급집계 As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnResult사용자별품목지급집계 As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents btnRefresh보유카드발급현황 As System.Windows.Forms.Button
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents btnRefresh품목재고현황 As System.Windows.Forms.Button
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents vdt장비별품목지급집계 As vDatetimeTerm.vDatetimeTerm
+    Friend WithEvents vdt사용자별품목지급집계 As vDatetimeTerm.vDatetimeTerm
+    Friend WithEvents fgrid사용자별품목지급집계 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents fgrid보유카드발급현황 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents fgrid품목재고현황 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ym품목재고현황 As vDatetimeTerm.vYearMonth
+    Friend WithEvents 기초재고등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,50 @@
+Partial Class fmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 재고마감ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents VM업데이트정보ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 현장및장비관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 현장등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 매입처등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 품목등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 장비관리자등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 장비등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 시스템사용자등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnExportXls현장정보 As System.Windows.Forms.Button
+    Friend WithEvents btnExportXls장비별품목지급집계 As System.Windows.Forms.Button
+    Friend WithEvents btnExportXls사용자별품목지급집계 As System.Windows.Forms.Button
+    Friend WithEvents btn보유카드발급현황 As System.Windows.Forms.Button
+    Friend WithEvents btn품목재고현황 As System.Windows.Forms.Button
+    Friend WithEvents 비밀번호변경ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents VM도움말ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 설정ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CARDDB_999DataSet As vmmanager.CARDDB_999DataSet
+    Friend WithEvents 보유카드발급현황리스트BindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents 보유카드발급현황리스트TableAdapter As vmmanager.CARDDB_999DataSetTableAdapters.보유카드발급현황리스트TableAdapter
+    Friend WithEvents fgrid사용자별카드발급현황 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents btn사용자별카드발급현황 As System.Windows.Forms.Button
+    Friend WithEvents btnRefresh사용자별카드발급현황 As System.Windows.Forms.Button
+    Friend WithEvents 로그오프ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 사용자별카드발급현황리스트BindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents 사용자별카드발급현황리스트TableAdapter As vmmanager.CARDDB_999DataSetTableAdapters.사용자별카드발급현황리스트TableAdapter
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 카드등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 사용자카드할당ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 사용자지급종료일지정ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 사용자등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 사용자등록및카드할당개별ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

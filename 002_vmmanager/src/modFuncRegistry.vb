@@ -1,0 +1,45 @@
+Imports Microsoft.Win32
+
+Module modFuncRegistry
+    ''' <summary>
+    ''' Reads a value under HKEY_CURRENT_USER\rKey1\rKey2. When the key exists but the value does
+    ''' not, dVal is written there as the stored default.
+    ''' </summary>
+    Public Function Reg_Get_Value(rKey1 As String, rKey2 As String, sVal As String, dVal As String) As String
+
+        Try
+            ' If either key is missing, OpenSubKey returns Nothing and the chained call throws.
+            ' Control then goes to the Catch, which returns dVal without creating the key.
+            Dim RegKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(rKey1).OpenSubKey(rKey2)
+            Dim ReturnX As String = RegKey.GetValue(sVal, Nothing)
+            If IsNothing(ReturnX) Then
+                Reg_Set_Value(rKey1, rKey2, sVal, dVal)
+                Return Registry.CurrentUser.GetValue(rKey1 & "\" & rKey2 & "\" & sVal, dVal)
+            Else
+                Return ReturnX
+            End If
+        Catch ex As Exception
+            df.dListbox_add(fmMain.lstErrLog, "레지스트리 오류 / 사용함수:Reg_Get_Value")
+            Return dVal
+        End Try
+    End Function
+    ''' <summary>
+    ''' Registry에 설정값 입력
+    ''' </summary>
+    ''' <param name="rKey1">상위 키</param>
+    ''' <param name="rKey2">하위 키</param>
+    ''' <param name="sVal">값 이름</param>
+    ''' <param name="dVal">저장할 값</param>
+    Public Sub Reg_Set_Value(rKey1 As String, rKey2 As String, sVal As String, dVal As String)
+        Try
+            Dim RegKey As Microsoft.Win32.RegistryKey
+            ' CreateSubKey opens existing keys and creates missing ones, so this works on a first
+            ' run.
+            RegKey = Registry.CurrentUser.CreateSubKey(rKey1).CreateSubKey(rKey2)
+            RegKey.SetValue(sVal, dVal)
+            RegKey.Close()
+        Catch ex As Exception
+            df.dListbox_add(fmMain.lstErrLog, "레지스트리 오류 / 사용함수:Reg_Set_Value")
+        End Try
+    End Sub
+End Module
