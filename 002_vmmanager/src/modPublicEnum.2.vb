@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Module modPublicEnum
+Partial Public Module modPublicEnum
     ''' <summary>
     ''' Values start at 1, so 0 means neither a new save nor an update.
     ''' </summary>
@@ -19,12 +19,5 @@ Module modPublicEnum
         CryptographPass = 2
         KerberosGSSAPI = 3
         NTLM = 4
-    End Enum
-    ''' <summary>
-    ''' Stock-out is 1 and stock-in is 2.
-    ''' </summary>
-    Public Enum enumSlipTypeCode
-        SLIP_TYPE_STORAGE_OUT = 1
-        SLIP_TYPE_STORAGE_IN = 2
     End Enum
 End Module

@@ -1,4 +1,4 @@
-Module modPublicEnum
+Partial Module modPublicEnum
 
 
 #Region " Enum "
@@ -32,6 +32,11 @@ Module modPublicEnum
         입금
         출금
         QCAS
+        ''' <summary>
+        ''' Stock-out is 1 and stock-in is 2.
+        ''' </summary>
+        SLIP_TYPE_STORAGE_OUT = 1
+        SLIP_TYPE_STORAGE_IN = 2
     End Enum
 
 
