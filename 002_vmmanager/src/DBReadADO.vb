@@ -82,9 +82,14 @@ Public Class DBReadADO
         ' new reader.
         If Not _ADODataReader.Read Then
             _ADODataReader.Close()
+            RowData = Nothing
             Return False
         End If
 
+        RowData = New DBRecord
+        For i As Integer = 0 To _ADODataReader.FieldCount - 1
+            RowData(_ADODataReader.GetName(i).ToLower) = _ADODataReader.GetValue(i)
+        Next
         Return True
     End Function
 

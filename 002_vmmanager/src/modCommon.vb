@@ -17,7 +17,7 @@ Module modCommon
         Dim iCal As DateTime = (vdt + "-01")
         Dim rtn As String = "1900-01-01 23:59:59"
         Try
-            Dim intvType As Integer = DateInterval.Day
+            Dim intvType As DateInterval = DateInterval.Day
             Dim intvValue As Double = -1
             ' Next month's 1st minus one day gives the last day, including February in leap years.
             Dim oCal As DateTime = DateAdd(DateInterval.Month, 1, iCal)
