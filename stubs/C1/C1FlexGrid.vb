@@ -50,6 +50,7 @@ Namespace C1.Win.C1FlexGrid
         Private _top As Integer = 1, _sx As Integer, _stale As Boolean, _finishing As Boolean, _er As Integer = -1, _ec As Integer
         Private _src As Object, _list As IList, _colInfo As String, _sortCol As Integer = -1, _sortDesc As Boolean
         Private ReadOnly _filters As New Dictionary(Of Column, String)
+        Private _dd As ToolStripDropDown, _tb As ToolStripTextBox, _fcol As Column
         Private WithEvents _vs As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
         Private WithEvents _hs As New HScrollBar With {.Dock = DockStyle.Bottom, .Visible = False}
         Private WithEvents _ed As New EdBox With {.Visible = False, .BorderStyle = BorderStyle.None}
@@ -201,7 +202,7 @@ Namespace C1.Win.C1FlexGrid
             Next
             If _list Is Nothing Then
                 _stale = False
-                Rows.Items.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Items.Count - Rows.Fixed))
+                TrimData()
                 Changed()
                 Return
             End If
@@ -223,12 +224,16 @@ Namespace C1.Win.C1FlexGrid
         Friend Sub Sync()
             If Not _stale Then Return
             _stale = False
-            Rows.Items.RemoveRange(Rows.Fixed, Math.Max(0, Rows.Items.Count - Rows.Fixed))
+            TrimData()
             For Each it In _list
                 Rows.Items.Add(New Row With {.Item = it})
             Next
             ApplyFilter()
             Changed()
+        End Sub
+
+        Private Sub TrimData()
+            If Rows.Items.Count > Rows.Fixed Then Rows.Items.RemoveRange(Rows.Fixed, Rows.Items.Count - Rows.Fixed)
         End Sub
 
         ' Called after rows or columns change: keeps the cursor inside the grid.
@@ -357,21 +362,35 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         Private Sub ShowFilter(c As Integer, pt As Point)
-            Dim col = Cols.L(c), tb As New ToolStripTextBox With {.Text = If(_filters.ContainsKey(col), _filters(col), "")}
-            Dim dd As New ToolStripDropDown
-            dd.Items.Add(New ToolStripLabel("필터 (비우면 해제, Enter)"))
-            dd.Items.Add(tb)
-            AddHandler tb.KeyDown, Sub(s, ke)
-                                       If ke.KeyCode <> Keys.Enter Then Return
-                                       ke.SuppressKeyPress = True
-                                       dd.Close()
-                                       If tb.Text.Trim() = "" Then _filters.Remove(col) Else _filters(col) = tb.Text.Trim()
-                                       RemoveNodes()
-                                       ApplyFilter()
-                                       RaiseEvent AfterFilter(Me, EventArgs.Empty)
-                                   End Sub
-            dd.Show(Me, pt)
-            tb.Focus()
+            If _dd Is Nothing Then
+                _dd = New ToolStripDropDown
+                _tb = New ToolStripTextBox
+                _dd.Items.Add(New ToolStripLabel("필터 (비우면 해제)"))
+                _dd.Items.Add(_tb)
+                AddHandler _tb.KeyDown, Sub(s, ke)
+                                            If ke.KeyCode <> Keys.Enter Then Return
+                                            ke.SuppressKeyPress = True
+                                            _dd.Close()
+                                            SetFilter(_fcol, _tb.Text.Trim())
+                                        End Sub
+            End If
+            _fcol = Cols.L(c)
+            _tb.Text = If(_filters.ContainsKey(_fcol), _filters(_fcol), "")
+            _dd.Show(Me, pt)
+            _tb.Focus()
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then _dd?.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+
+        ' Rows whose text in the column does not contain the given text are hidden; "" removes the column's condition.
+        Private Sub SetFilter(col As Column, text As String)
+            If text = "" Then _filters.Remove(col) Else _filters(col) = text
+            RemoveNodes()
+            ApplyFilter()
+            RaiseEvent AfterFilter(Me, EventArgs.Empty)
         End Sub
 
         Private Sub ApplyFilter()
@@ -750,7 +769,7 @@ Namespace C1.Win.C1FlexGrid
                 For c = 0 To Cols.L.Count - 1
                     Dim w = 20
                     For r = 0 To Math.Min(Rows.L.Count, 1000) - 1
-                        If Not Rows.L(r).Hidden Then w = Math.Max(w, CInt(g.MeasureString(CellText(r, c), Font).Width) + 10)
+                        If Not Rows.L(r).Hidden Then w = Math.Max(w, CInt(g.MeasureString(CellText(r, c), Font).Width) + If(r < Rows.Fixed AndAlso AllowFiltering, 22, 10))
                     Next
                     Cols.L(c).Width = Math.Min(w, 400)
                 Next

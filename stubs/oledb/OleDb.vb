@@ -3,6 +3,7 @@
 ' types win over System.Data.dll's for the program's code.
 Imports System.Data.Common
 Imports System.Data.SqlClient
+Imports System.Linq
 
 Namespace Global.System.Data.OleDb
 
@@ -169,8 +170,9 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbException
         Inherits DbException
 
+        ' Mono의 SqlException.Message는 오류 문장을 두 번 담으므로 오류마다의 문장을 잇는다.
         Friend Sub New(ByVal ex As SqlException, Optional ByVal connecting As Boolean = False)
-            MyBase.New(ex.Message, ErrorCodeOf(ex, connecting))
+            MyBase.New(String.Join(vbLf, ex.Errors.Cast(Of SqlError).Select(Function(e) e.Message)), ErrorCodeOf(ex, connecting))
         End Sub
 
         Private Shared Function ErrorCodeOf(ByVal ex As SqlException, ByVal connecting As Boolean) As Integer
