@@ -38,6 +38,18 @@ Public Module TestKit
         StartWatch()
     End Sub
 
+    ''' <summary>Answers the next open/save file dialog with a path, as if typed and confirmed.</summary>
+    Public Sub AnswerFile(path As String)
+        OnForms.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic),
+            Sub(f)
+                Dim d = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                Dim fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+                CType(fld("fileNameComboBox"), ComboBox).Text = path
+                CType(fld("openSaveButton"), Button).PerformClick()
+            End Sub))
+        StartWatch()
+    End Sub
+
     ''' <summary>The last message box text, or "" when none was shown.</summary>
     Public Function LastMessage() As String
         Return If(Messages.Count = 0, "", Messages(Messages.Count - 1))
@@ -84,10 +96,12 @@ Public Module TestKit
                 b.PerformClick()
             Else
                 Dim h = OnForms.FirstOrDefault(Function(p) p.Key Is f.GetType())
-                If h.Key Is Nothing Then Continue For
+                ' A form's Load may still wait on a message box of its own: answer that first.
+                If h.Key Is Nothing OrElse Application.OpenForms.Cast(Of Form).Any(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso Not Seen.Contains(x)) Then Continue For
                 Seen.Add(f)
                 OnForms.Remove(h)
-                h.Value.Invoke(f)
+                ' Run outside this Tick, so that message boxes the action opens are answered by the next ticks.
+                f.BeginInvoke(New Action(Sub() h.Value.Invoke(f)))
             End If
         Next
     End Sub
