@@ -114,7 +114,7 @@ Partial Public Class fmMain
         strQuery = strQuery & "        USING_DATETIME <= @작업종료일시        " & vbCrLf
         strQuery = strQuery & "    GROUP BY      " & vbCrLf
         strQuery = strQuery & "        CONVERT(NVARCHAR(7) , USING_DATETIME , 25) , GDS_TYPE    " & vbCrLf
-        strQuery = strQuery & ") AS 지급               ON 지급.규격코드 = 재고.규격코드 " & vbCrLf
+        strQuery = strQuery & ") AS 지급               ON 품목.규격코드 = 지급.규격코드 " & vbCrLf
         strQuery = strQuery & "LEFT JOIN  " & vbCrLf
         strQuery = strQuery & "(                                                                        " & vbCrLf
         strQuery = strQuery & "    SELECT P.규격코드 , SUM(ISNULL(S.입고수량,0)) AS 입고소계 FROM 입고전표 M LEFT JOIN 입고전표SUB S ON M.전표번호 = S.전표번호 " & vbCrLf
@@ -126,7 +126,7 @@ Partial Public Class fmMain
         ' Lines whose 품목코드 has no match in 품목 are grouped under a NULL code, and a NULL code never
         ' satisfies an equality join.
         strQuery = strQuery & "    GROUP BY P.규격코드 " & vbCrLf
-        strQuery = strQuery & ") AS 입고               ON 지급.규격코드 = 입고.규격코드      " & vbCrLf
+        strQuery = strQuery & ") AS 입고               ON 품목.규격코드 = 입고.규격코드      " & vbCrLf
         strQuery = strQuery & "LEFT JOIN  " & vbCrLf
         strQuery = strQuery & "(                                                                        " & vbCrLf
         strQuery = strQuery & "    SELECT P.규격코드 , SUM(ISNULL(S.출고수량,0)) AS 출고소계 FROM 출고전표 M LEFT JOIN 출고전표SUB S ON M.전표번호 = S.전표번호 " & vbCrLf
@@ -136,7 +136,7 @@ Partial Public Class fmMain
         strQuery = strQuery & "        AND  " & vbCrLf
         strQuery = strQuery & "        M.출고일 <=  @작업종료일시        " & vbCrLf
         strQuery = strQuery & "    GROUP BY P.규격코드 " & vbCrLf
-        strQuery = strQuery & ") AS 출고               ON 지급.규격코드 = 출고.규격코드      " & vbCrLf
+        strQuery = strQuery & ") AS 출고               ON 품목.규격코드 = 출고.규격코드      " & vbCrLf
 
         Try                                                 '예외처리 시작
             ' Only a return of 1 loads data. A return of 0 leaves the empty grid from InitGrid,
