@@ -546,7 +546,7 @@ Module modGlobalFunction
     Public Sub ExportXLS(ByVal formobj As System.Windows.Forms.Form, ByRef fGrid As C1.Win.C1FlexGrid.C1FlexGrid, fname As String)
         Dim FileDialogBox As New SaveFileDialog
         With FileDialogBox
-            .AddExtension = False
+            .AddExtension = True
             .DefaultExt = "xls"                 '엑셀파일
             .Filter = "xls files (*.xls)|"         ' 저장파일형식
             .FilterIndex = 1
