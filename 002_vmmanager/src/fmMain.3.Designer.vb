@@ -43,6 +43,7 @@ Partial Class fmMain
     Friend WithEvents 사용자별카드발급현황리스트TableAdapter As vmmanager.CARDDB_999DataSetTableAdapters.사용자별카드발급현황리스트TableAdapter
     Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 카드등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 카드번호생성ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 사용자카드할당ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 사용자지급종료일지정ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 사용자등록관리ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -242,6 +242,10 @@ Partial Public Class fmMain
         fm카드등록관리.ShowDialog()
     End Sub
 
+    Private Sub 카드번호생성ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 카드번호생성ToolStripMenuItem.Click
+        fm카드번호생성.ShowDialog()
+    End Sub
+
     Private Sub 사용자등록관리ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 사용자등록관리ToolStripMenuItem.Click
         fm사용자등록관리.ShowDialog()
     End Sub

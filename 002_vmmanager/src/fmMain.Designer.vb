@@ -32,6 +32,7 @@ Partial Class fmMain
         Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
         Me.카드등록관리ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.카드번호생성ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.사용자카드할당ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.사용자지급종료일지정ToolStripMenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
         Me.사용자등록관리ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -226,7 +227,7 @@ Partial Class fmMain
         Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
         Me.ToolStripMenuItem10.Size = New System.Drawing.Size(263, 6)
         'ToolStripMenuItem17
-        Me.ToolStripMenuItem17.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.카드등록관리ToolStripMenuItem, Me.사용자카드할당ToolStripMenuItem, Me.사용자지급종료일지정ToolStripMenuItem17, Me.사용자등록관리ToolStripMenuItem})
+        Me.ToolStripMenuItem17.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.카드등록관리ToolStripMenuItem, Me.카드번호생성ToolStripMenuItem, Me.사용자카드할당ToolStripMenuItem, Me.사용자지급종료일지정ToolStripMenuItem17, Me.사용자등록관리ToolStripMenuItem})
         Me.ToolStripMenuItem17.Name = "ToolStripMenuItem17"
         Me.ToolStripMenuItem17.Size = New System.Drawing.Size(266, 22)
         Me.ToolStripMenuItem17.Text = "일괄 작업"
@@ -234,6 +235,8 @@ Partial Class fmMain
         Me.카드등록관리ToolStripMenuItem.Name = "카드등록관리ToolStripMenuItem"
         Me.카드등록관리ToolStripMenuItem.Size = New System.Drawing.Size(238, 22)
         Me.카드등록관리ToolStripMenuItem.Text = "카드 등록 관리(일괄)"
+        Me.카드번호생성ToolStripMenuItem.Name = "카드번호생성ToolStripMenuItem"
+        Me.카드번호생성ToolStripMenuItem.Text = "카드 번호 생성(일괄)"
         '사용자카드할당ToolStripMenuItem
         Me.사용자카드할당ToolStripMenuItem.Name = "사용자카드할당ToolStripMenuItem"
         Me.사용자카드할당ToolStripMenuItem.Size = New System.Drawing.Size(238, 22)
