@@ -175,6 +175,7 @@ Namespace C1.Win.C1FlexGrid
                 Return _src
             End Get
             Set(value As Object)
+                If value Is Nothing AndAlso _src Is Nothing Then Return ' unbinding an unbound grid keeps its rows (the .xls screens rename columns over loaded rows)
                 Dim bl = TryCast(_list, IBindingList)
                 If bl IsNot Nothing Then RemoveHandler bl.ListChanged, AddressOf OnListChanged
                 _src = value
