@@ -38,6 +38,18 @@ Public Module TestKit
         StartWatch()
     End Sub
 
+    ''' <summary>Answers the next open or save file dialog with a path, typed into its name box and confirmed.</summary>
+    Public Sub AnswerFile(path As String)
+        Dim t = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
+        OnForms.Add(New KeyValuePair(Of Type, Action(Of Form))(t, Sub(f)
+            Dim d = t.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            Dim c = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+            CType(c("fileNameComboBox"), ComboBox).Text = path
+            CType(c("openSaveButton"), Button).PerformClick()
+        End Sub))
+        StartWatch()
+    End Sub
+
     ''' <summary>The last message box text, or "" when none was shown.</summary>
     Public Function LastMessage() As String
         Return If(Messages.Count = 0, "", Messages(Messages.Count - 1))
