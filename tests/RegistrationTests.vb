@@ -131,6 +131,7 @@ Public Class RegistrationTests
         Assert.True(IsDBNull(Scalar("SELECT SITE_ID FROM RF_VM_INFO WHERE VM_SERIAL = @p0", serial)))
         f.Dispose()
     End Sub
+
     <Fact>
     Public Sub UserIsAddedWithASiteAndUpdated()
         Connect()
