@@ -38,15 +38,15 @@ Public Module TestKit
         StartWatch()
     End Sub
 
-    ''' <summary>Answers the next open/save file dialog with a path, as if typed and confirmed.</summary>
+    ''' <summary>Answers the next open or save file dialog with a path, typed into its name box and confirmed.</summary>
     Public Sub AnswerFile(path As String)
-        OnForms.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic),
-            Sub(f)
-                Dim d = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                Dim fld = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
-                CType(fld("fileNameComboBox"), ComboBox).Text = path
-                CType(fld("openSaveButton"), Button).PerformClick()
-            End Sub))
+        Dim t = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
+        OnForms.Add(New KeyValuePair(Of Type, Action(Of Form))(t, Sub(f)
+            Dim d = t.GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            Dim c = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+            CType(c("fileNameComboBox"), ComboBox).Text = path
+            CType(c("openSaveButton"), Button).PerformClick()
+        End Sub))
         StartWatch()
     End Sub
 
