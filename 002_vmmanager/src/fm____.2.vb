@@ -309,6 +309,9 @@ Public Class fm입고전표
     Private Sub txtClientName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientName.Enter, txtSlipMemo1.Enter
         StartEditValue = CType(sender, System.Windows.Forms.TextBox).Text.ToString
     End Sub
+    Private Sub fGrid_StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fGrid.StartEdit
+        StartEditValue = Convert.ToString(fGrid(e.Row, e.Col))
+    End Sub
 
     Private Sub txtClientName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtClientName.Validating, txtSlipMemo1.Validating
         Dim objName As String = ""

@@ -288,6 +288,9 @@ Public Class fm출고전표
         StartEditValue = CType(sender, TextBox).Text.ToString()
 
     End Sub
+    Private Sub fGrid_StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fGrid.StartEdit
+        StartEditValue = Convert.ToString(fGrid(e.Row, e.Col))
+    End Sub
     Private Sub txtClientName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles txtSlipMemo1.Validating, txtEmpName.Validating
         Dim ThisTextBoxName As String

@@ -9,7 +9,7 @@ Module modFindGds
         ' row 1 or above the edit is cleared and cancelled.
         If vGrid.Editor.Text.Length >= 1 And vGrid.Editor.Text.Trim = "" Then
             If e.Row > 1 Then
-                NextItem = vGrid(e.Row - 1, "품명")    '입력한 행이 첫행이 아니고 지지우면 윗행의 품명값이 nextitem에 입력됨
+                NextItem = vGrid(e.Row - 1, "품목명")    '입력한 행이 첫행이 아니고 지지우면 윗행의 품명값이 nextitem에 입력됨
             Else
                 NextItem = ""
                 vGrid.Editor.Text = ""

@@ -148,6 +148,7 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         ' ---- column layout, binding ----
+        ' ColumnInfo: "|"-separated entries Name[:Caption[:flags]] from column 0; flags H = hidden, R = read-only.
         Public Property ColumnInfo As String
             Get
                 Return _colInfo
@@ -163,9 +164,10 @@ Namespace C1.Win.C1FlexGrid
                 Dim parts = value.Split("|"c)
                 Cols.Count = parts.Length
                 For i = 0 To parts.Length - 1
-                    Dim p = parts(i).Split(New Char() {":"c}, 2)
+                    Dim p = parts(i).Split(New Char() {":"c}, 3)
                     Cols.L(i).Name = p(0)
-                    Cols.L(i).Caption = p(p.Length - 1)
+                    Cols.L(i).Caption = p(Math.Min(p.Length - 1, 1))
+                    If p.Length = 3 Then Cols.L(i).Visible = Not p(2).Contains("H") : Cols.L(i).AllowEditing = Not p(2).Contains("R")
                 Next
             End Set
         End Property
@@ -437,6 +439,12 @@ Namespace C1.Win.C1FlexGrid
             End Get
         End Property
 
+        Public Function StartEditing(row As Integer, col As Integer) As Boolean
+            MoveTo(row, col)
+            BeginEdit(Nothing)
+            Return _er >= 0
+        End Function
+
         Private Function CanEdit(r As Integer, c As Integer) As Boolean
             Return AllowEditing AndAlso r >= Rows.Fixed AndAlso c >= Cols.Fixed AndAlso r < Rows.Count AndAlso c < Cols.Count AndAlso
                    Cols.L(c).AllowEditing AndAlso Not Rows.L(r).Node
@@ -460,13 +468,15 @@ Namespace C1.Win.C1FlexGrid
             If typed Is Nothing Then _ed.SelectAll() Else _ed.SelectionStart = _ed.Text.Length
         End Sub
 
-        ' Raises ValidateEdit; unless cancelled, stores the editor's text ("" as empty) and raises AfterEdit. The editor closes either way.
-        Private Function FinishEdit() As Boolean
+        ' Raises ValidateEdit; unless cancelled, stores the editor's text ("" as empty) and raises AfterEdit. The editor closes,
+        ' except when ValidateEdit cancels a key's end of the edit (keep): then it stays open, as in C1.
+        Private Function FinishEdit(Optional keep As Boolean = False) As Boolean
             If _er < 0 OrElse _finishing Then Return _er < 0
             _finishing = True
             Try
                 Dim r = _er, c = _ec, v As New ValidateEditEventArgs(r, c)
                 RaiseEvent ValidateEdit(Me, v)
+                If v.Cancel AndAlso keep Then Return False
                 If Not v.Cancel Then
                     Try
                         SetData(r, c, If(_ed.Text = "", Nothing, _ed.Text))
@@ -498,7 +508,7 @@ Namespace C1.Win.C1FlexGrid
                 Case Keys.Escape : e.SuppressKeyPress = True : CloseEditor()
                 Case Keys.Enter, Keys.Up, Keys.Down
                     e.SuppressKeyPress = True
-                    If FinishEdit() Then Navigate(e.KeyCode)
+                    If FinishEdit(True) Then Navigate(e.KeyCode)
             End Select
         End Sub
 
