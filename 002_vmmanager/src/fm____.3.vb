@@ -146,10 +146,10 @@ Public Class fm출고전표
     End Sub
     Private Sub txtClientName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles txtEmpName.KeyPress, dtSlipDate.KeyPress
-        ' Enter is swallowed and moves to the next control, so it neither beeps nor submits.
+        ' Enter is swallowed: from the manager box it jumps to 품목명 in the grid, from the date to the next control.
         If e.KeyChar = ChrW(Keys.Return) Then
             e.Handled = True
-            If CType(sender, Control).Name = "txtClientName" Then
+            If CType(sender, Control).Name = "txtEmpName" Then
                 fGrid.Focus()
                 fGrid.Col = fGrid.Cols("품목명").Index
             Else

@@ -474,9 +474,12 @@ Namespace C1.Win.C1FlexGrid
             If _er < 0 OrElse _finishing Then Return _er < 0
             _finishing = True
             Try
-                Dim r = _er, c = _ec, v As New ValidateEditEventArgs(r, c)
+                Dim r = _er, c = _ec, v As New ValidateEditEventArgs(r, c), had = _ed.Focused
                 RaiseEvent ValidateEdit(Me, v)
-                If v.Cancel AndAlso keep Then Return False
+                If v.Cancel AndAlso keep Then
+                    If had AndAlso FindForm()?.ActiveControl Is _ed Then _ed.Focus()
+                    Return False
+                End If
                 If Not v.Cancel Then
                     Try
                         SetData(r, c, If(_ed.Text = "", Nothing, _ed.Text))
@@ -484,7 +487,7 @@ Namespace C1.Win.C1FlexGrid
                         v.Cancel = True
                     End Try
                 End If
-                CloseEditor()
+                CloseEditor(had)
                 If Not v.Cancel Then RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))
                 Return Not v.Cancel
             Finally
@@ -492,8 +495,9 @@ Namespace C1.Win.C1FlexGrid
             End Try
         End Function
 
-        Private Sub CloseEditor()
-            Dim had = _ed.Focused
+        ' Gives the focus back to the grid if the editor had it (before ValidateEdit's dialogs, for FinishEdit).
+        Private Sub CloseEditor(Optional had As Boolean = False)
+            had = had OrElse _ed.Focused
             _er = -1
             _ed.Visible = False
             If had Then Focus()
