@@ -148,6 +148,7 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         ' ---- column layout, binding ----
+        ' ColumnInfo: "|"-separated entries Name[:Caption[:flags]] from column 0; flags H = hidden, R = read-only.
         Public Property ColumnInfo As String
             Get
                 Return _colInfo
@@ -163,9 +164,10 @@ Namespace C1.Win.C1FlexGrid
                 Dim parts = value.Split("|"c)
                 Cols.Count = parts.Length
                 For i = 0 To parts.Length - 1
-                    Dim p = parts(i).Split(New Char() {":"c}, 2)
+                    Dim p = parts(i).Split(New Char() {":"c}, 3)
                     Cols.L(i).Name = p(0)
-                    Cols.L(i).Caption = p(p.Length - 1)
+                    Cols.L(i).Caption = p(Math.Min(p.Length - 1, 1))
+                    If p.Length = 3 Then Cols.L(i).Visible = Not p(2).Contains("H") : Cols.L(i).AllowEditing = Not p(2).Contains("R")
                 Next
             End Set
         End Property
@@ -438,6 +440,12 @@ Namespace C1.Win.C1FlexGrid
             End Get
         End Property
 
+        Public Function StartEditing(row As Integer, col As Integer) As Boolean
+            MoveTo(row, col)
+            BeginEdit(Nothing)
+            Return _er >= 0
+        End Function
+
         Private Function CanEdit(r As Integer, c As Integer) As Boolean
             Return AllowEditing AndAlso r >= Rows.Fixed AndAlso c >= Cols.Fixed AndAlso r < Rows.Count AndAlso c < Cols.Count AndAlso
                    Cols.L(c).AllowEditing AndAlso Not Rows.L(r).Node
@@ -461,13 +469,18 @@ Namespace C1.Win.C1FlexGrid
             If typed Is Nothing Then _ed.SelectAll() Else _ed.SelectionStart = _ed.Text.Length
         End Sub
 
-        ' Raises ValidateEdit; unless cancelled, stores the editor's text ("" as empty) and raises AfterEdit. The editor closes either way.
-        Private Function FinishEdit() As Boolean
+        ' Raises ValidateEdit; unless cancelled, stores the editor's text ("" as empty) and raises AfterEdit. The editor closes,
+        ' except when ValidateEdit cancels a key's end of the edit (keep): then it stays open, as in C1.
+        Private Function FinishEdit(Optional keep As Boolean = False) As Boolean
             If _er < 0 OrElse _finishing Then Return _er < 0
             _finishing = True
             Try
-                Dim r = _er, c = _ec, v As New ValidateEditEventArgs(r, c)
+                Dim r = _er, c = _ec, v As New ValidateEditEventArgs(r, c), had = _ed.Focused
                 RaiseEvent ValidateEdit(Me, v)
+                If v.Cancel AndAlso keep Then
+                    If had AndAlso FindForm()?.ActiveControl Is _ed Then _ed.Focus()
+                    Return False
+                End If
                 If Not v.Cancel Then
                     Try
                         SetData(r, c, If(_ed.Text = "", Nothing, _ed.Text))
@@ -475,7 +488,7 @@ Namespace C1.Win.C1FlexGrid
                         v.Cancel = True
                     End Try
                 End If
-                CloseEditor()
+                CloseEditor(had)
                 If Not v.Cancel Then RaiseEvent AfterEdit(Me, New RowColEventArgs(r, c))
                 Return Not v.Cancel
             Finally
@@ -483,8 +496,9 @@ Namespace C1.Win.C1FlexGrid
             End Try
         End Function
 
-        Private Sub CloseEditor()
-            Dim had = _ed.Focused
+        ' Gives the focus back to the grid if the editor had it (before ValidateEdit's dialogs, for FinishEdit).
+        Private Sub CloseEditor(Optional had As Boolean = False)
+            had = had OrElse _ed.Focused
             _er = -1
             _ed.Visible = False
             If had Then Focus()
@@ -499,7 +513,7 @@ Namespace C1.Win.C1FlexGrid
                 Case Keys.Escape : e.SuppressKeyPress = True : CloseEditor()
                 Case Keys.Enter, Keys.Up, Keys.Down
                     e.SuppressKeyPress = True
-                    If FinishEdit() Then Navigate(e.KeyCode)
+                    If FinishEdit(True) Then Navigate(e.KeyCode)
             End Select
         End Sub
 
