@@ -185,7 +185,7 @@ Public Class fm재고마감
         qry &= "        USING_DATETIME <= @작업종료일시                                                                                            " & vbCrLf
         qry &= "    GROUP BY                                                                                                                       " & vbCrLf
         qry &= "        CONVERT(NVARCHAR(7) , USING_DATETIME , 25) , GDS_TYPE                                                                      " & vbCrLf
-        qry &= ") As 지급               On 지급.규격코드 = 재고.규격코드                                                                           " & vbCrLf
+        qry &= ") As 지급               On 품목.규격코드 = 지급.규격코드                                                                           " & vbCrLf
         qry &= "LEFT JOIN                                                                                                                          " & vbCrLf
         qry &= "(                                                                                                                                  " & vbCrLf
         qry &= "    Select P.규격코드 , SUM(ISNULL(S.입고수량,0)) As 입고소계 FROM 입고전표 M LEFT JOIN 입고전표SUB S On M.전표번호 = S.전표번호   " & vbCrLf
@@ -195,7 +195,7 @@ Public Class fm재고마감
         qry &= "        And                                                                                                                        " & vbCrLf
         qry &= "        M.입고일 <=  @작업종료일시                                                                                                 " & vbCrLf
         qry &= "    GROUP BY P.규격코드                                                                                                            " & vbCrLf
-        qry &= ") As 입고               On 지급.규격코드 = 입고.규격코드                                                                           " & vbCrLf
+        qry &= ") As 입고               On 품목.규격코드 = 입고.규격코드                                                                           " & vbCrLf
         qry &= "LEFT JOIN                                                                                                                          " & vbCrLf
         qry &= "(                                                                                                                                  " & vbCrLf
         qry &= "    Select P.규격코드 , SUM(ISNULL(S.출고수량,0)) As 출고소계 FROM 출고전표 M LEFT JOIN 출고전표SUB S On M.전표번호 = S.전표번호   " & vbCrLf
@@ -205,7 +205,7 @@ Public Class fm재고마감
         qry &= "        And                                                                                                                        " & vbCrLf
         qry &= "        M.출고일 <=  @작업종료일시                                                                                                 " & vbCrLf
         qry &= "    GROUP BY P.규격코드                                                                                                            " & vbCrLf
-        qry &= ") As 출고               On 지급.규격코드 = 출고.규격코드                                                                           " & vbCrLf
+        qry &= ") As 출고               On 품목.규격코드 = 출고.규격코드                                                                           " & vbCrLf
         Try
             Select Case RunQrySelect(qry, OleRdr)
                 Case 1
