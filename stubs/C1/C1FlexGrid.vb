@@ -156,11 +156,6 @@ Namespace C1.Win.C1FlexGrid
             Set(value As String)
                 _colInfo = value
                 If String.IsNullOrEmpty(value) Then Return
-                Dim n As Integer
-                If value.Contains("Columns:") Then
-                    If Integer.TryParse(value.Split(","c)(0), n) Then Cols.Count = n
-                    Return
-                End If
                 Dim parts = value.Split("|"c)
                 Cols.Count = parts.Length
                 For i = 0 To parts.Length - 1
