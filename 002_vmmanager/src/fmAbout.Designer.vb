@@ -79,6 +79,7 @@ Partial Class fmAbout
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnExit
         Me.ClientSize = New System.Drawing.Size(628, 668)
+        Me.Text = "프로그램 정보"
         Me.ControlBox = False
         Me.Controls.Add(Me.lblProgVer)
         Me.Controls.Add(Me.lblProgtitle)
@@ -87,7 +88,6 @@ Partial Class fmAbout
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Name = "fmAbout"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "프로그램 정보"
         Me.TopMost = True
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

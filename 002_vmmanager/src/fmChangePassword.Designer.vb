@@ -172,6 +172,7 @@ Partial Class fmChangePassword
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(343, 318)
+        Me.Text = "로그인 비밀번호 변경"
         Me.ControlBox = False
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
@@ -190,7 +191,6 @@ Partial Class fmChangePassword
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
         Me.Name = "fmChangePassword"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "로그인 비밀번호 변경"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -192,6 +192,7 @@ Partial Class fmLogin
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnExit
         Me.ClientSize = New System.Drawing.Size(748, 475)
+        Me.Text = "로그인"
         Me.ControlBox = False
         Me.Controls.Add(Me.btnHelp)
         Me.Controls.Add(Me.chkKeepLastUserID)
@@ -213,7 +214,6 @@ Partial Class fmLogin
         Me.MinimizeBox = False
         Me.Name = "fmLogin"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "로그인"
         Me.TopMost = True
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.stbar.ResumeLayout(False)

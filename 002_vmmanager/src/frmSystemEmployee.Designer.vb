@@ -362,13 +362,13 @@ Partial Class fm시스템사용자등록관리
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnExit
         Me.ClientSize = New System.Drawing.Size(799, 594)
+        Me.Text = "시스템사용자등록관리"
         Me.ControlBox = False
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Name = "fm시스템사용자등록관리"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "시스템사용자등록관리"
         Me.Panel1.ResumeLayout(False)
         CType(Me.fgrid시스템사용자등록관리, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel2.ResumeLayout(False)
