@@ -4,6 +4,7 @@ Public Class fmAbout
     ''' Clicking the picture also closes the form.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnExit.Click, PictureBox1.Click
+        Me.DialogResult = DialogResult.Cancel
         Me.Dispose()
 
     End Sub

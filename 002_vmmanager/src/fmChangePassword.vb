@@ -14,7 +14,7 @@ Public Class fmChangePassword
         If InputDataOK() Then
             If SavePassword() Then
                 MessageBox.Show("비밀번호가 변경되었습니다." + vbCrLf + vbCrLf + "다음 로그인부터 적용됩니다.", "비밀번호 변경 성공", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                btnCancel_Click(sender, e)
+                btnCancel.PerformClick()
             End If
         End If
     End Sub
