@@ -181,7 +181,7 @@ Namespace C1.Win.C1FlexGrid
                 _list = If(TypeOf value Is DataTable, DirectCast(value, DataTable).DefaultView, TryCast(value, IList))
                 bl = TryCast(_list, IBindingList)
                 If bl IsNot Nothing Then AddHandler bl.ListChanged, AddressOf OnListChanged
-                Bind()
+                Bind(True)
             End Set
         End Property
 
@@ -194,7 +194,8 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         ' One column per data field after the fixed columns: columns already named after a field keep their place and settings, the rest follow.
-        Private Sub Bind()
+        ' A new DataSource regenerates the columns (AutoGenerateColumns): kept columns then show the data's caption and are visible again.
+        Private Sub Bind(Optional fresh As Boolean = False)
             FinishEdit()
             Dim old = Cols.L.ToList(), fx = Math.Min(Cols.Fixed, old.Count)
             For Each c In old
@@ -211,6 +212,7 @@ Namespace C1.Win.C1FlexGrid
             For Each c In old.Skip(fx)
                 c.Prop = props.Find(Function(p) String.Equals(p.Name, c.Name, StringComparison.OrdinalIgnoreCase) AndAlso Not nc.Any(Function(k) k.Prop Is p))
                 If c.Prop IsNot Nothing Then nc.Add(c)
+                If c.Prop IsNot Nothing AndAlso fresh Then c.Caption = If(dv?.Table?.Columns(c.Prop.Name)?.Caption, c.Prop.DisplayName) : c.Visible = True
             Next
             For Each p In props.Where(Function(x) Not nc.Any(Function(k) k.Prop Is x))
                 nc.Add(New Column(Me) With {.Name = p.Name, .Caption = If(dv?.Table?.Columns(p.Name)?.Caption, p.DisplayName), .Prop = p})
