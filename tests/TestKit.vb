@@ -20,6 +20,8 @@ Public Module TestKit
         Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPATH", "127.0.0.1")
         Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPORT", If(Environment.GetEnvironmentVariable("DATABASEPORT"), "49512"))
         Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASENAME", "CARDDB_999")
+        ' closing the main window (funcDatabaseClose) leaves no connection object: make one as the program starts with
+        If OleCon Is Nothing Then OleCon = Activator.CreateInstance(GetType(modDatabase).GetField("OleCon").FieldType)
         DbConnectStatus = funcDataBaseConnect()
         Assert.True(DbConnectStatus)
         Uid = "user" : Ups = "1111" : Unm = "관리자" : Ups_FIRST_PASS_CHANGED = True
