@@ -149,6 +149,7 @@ Namespace C1.Win.C1FlexGrid
 
         ' ---- column layout, binding ----
         ' ColumnInfo: "|"-separated entries Name[:Caption[:flags]] from column 0; flags H = hidden, R = read-only.
+        ' A designer string "N,...,Columns:..." sets only the column count N.
         Public Property ColumnInfo As String
             Get
                 Return _colInfo
@@ -156,6 +157,11 @@ Namespace C1.Win.C1FlexGrid
             Set(value As String)
                 _colInfo = value
                 If String.IsNullOrEmpty(value) Then Return
+                Dim n As Integer
+                If value.Contains("Columns:") Then
+                    If Integer.TryParse(value.Split(","c)(0), n) Then Cols.Count = n
+                    Return
+                End If
                 Dim parts = value.Split("|"c)
                 Cols.Count = parts.Length
                 For i = 0 To parts.Length - 1
