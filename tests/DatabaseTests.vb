@@ -7,7 +7,7 @@ Public Class DatabaseTests
     Private Shared ReadOnly Tag As String = "DBT" & Guid.NewGuid().ToString("N").Substring(0, 8)
 
     <Fact>
-    Public Sub QueriesGiveTheCodesTheScreensReadForRowsNoRowsDuplicatesAndTooLongValues()
+    Public Sub QueriesGiveTheCodesTheScreensReadForRowsNoRowsDuplicatesNullsAndTooLongValues()
         Connect()
         Dim ins = "INSERT INTO RF_VM_INFO (VM_SERIAL, VM_INSTALL_PLACE) VALUES (970001, N'창고') SELECT N'저장'"
         Dim tooLong = New String("가"c, 51)
@@ -15,6 +15,7 @@ Public Class DatabaseTests
         Assert.Equal("저장", ReciveValue1)
         Assert.Equal(1, RunQryInsert(ins))
         Assert.Equal(2, RunQryInsert("INSERT INTO RF_VM_INFO (VM_SERIAL, VM_INSTALL_PLACE) VALUES (970002, N'" & tooLong & "')"))
+        Assert.Equal(2, RunQryInsert("INSERT INTO RF_VM_INFO (VM_SERIAL) VALUES (NULL)"))
         Assert.Equal(3, RunQryUpdate("UPDATE RF_VM_INFO SET VM_INSTALL_PLACE = N'" & tooLong & "' WHERE VM_SERIAL = 970001"))
         Assert.Equal(0, RunQryUpdate("UPDATE RF_VM_INFO SET VM_INSTALL_PLACE = N'사무실' WHERE VM_SERIAL = 970001"))
         Assert.Equal(1, RunQueryExecute("INSERT INTO RF_VM_INFO (VM_SERIAL) VALUES (970001)"))

@@ -164,7 +164,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' ErrorCode는 MSOLEDBSQL의 HRESULT: 중복 키/NULL 불가 -2147217873, 문자열 길이 초과 -2147217833,
+    ''' ErrorCode는 MSOLEDBSQL의 HRESULT: 중복 키 -2147217873, NULL 불가 칼럼에 NULL 또는 문자열 길이 초과 -2147217833,
     ''' 로그인 실패 -2147217843, 서버 연결 실패 -2147467259, 그 밖의 명령 오류 -2147217900.
     ''' </summary>
     Public Class OleDbException
@@ -177,9 +177,9 @@ Namespace Global.System.Data.OleDb
 
         Private Shared Function ErrorCodeOf(ByVal ex As SqlException, ByVal connecting As Boolean) As Integer
             Select Case ex.Number
-                Case 2627, 2601, 515
+                Case 2627, 2601
                     Return -2147217873
-                Case 8152
+                Case 515, 8152
                     Return -2147217833
                 Case 18456
                     Return -2147217843
