@@ -59,18 +59,13 @@ Namespace C1.C1Excel
     Public Class C1XLBook
         Friend WB As IWorkbook = New HSSFWorkbook()
         Public ReadOnly Property Sheets As New XLSheetCollection(Me)
-        Private _font As Font
 
         Public Sub Clear()
             WB = New HSSFWorkbook()
         End Sub
 
-        Public Property DefaultFont As Font
-            Get
-                Return _font
-            End Get
+        Public WriteOnly Property DefaultFont As Font
             Set(value As Font)
-                _font = value
                 Dim f = WB.GetFontAt(0)
                 f.FontName = value.Name
                 f.FontHeightInPoints = CShort(Math.Round(value.SizeInPoints))

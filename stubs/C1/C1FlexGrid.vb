@@ -48,7 +48,7 @@ Namespace C1.Win.C1FlexGrid
 
         Private _row As Integer = -1, _col As Integer = -1, _rowSel As Integer = -1, _colSel As Integer = -1
         Private _top As Integer = 1, _sx As Integer, _stale As Boolean, _finishing As Boolean, _er As Integer = -1, _ec As Integer
-        Private _src As Object, _list As IList, _colInfo As String, _sortCol As Integer = -1, _sortDesc As Boolean
+        Private _src As Object, _list As IList, _sortCol As Integer = -1, _sortDesc As Boolean
         Private ReadOnly _filters As New Dictionary(Of Column, String)
         Private _dd As ToolStripDropDown, _tb As ToolStripTextBox, _fcol As Column
         Private WithEvents _vs As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
@@ -150,12 +150,8 @@ Namespace C1.Win.C1FlexGrid
         ' ---- column layout, binding ----
         ' ColumnInfo: "|"-separated entries Name[:Caption[:flags]] from column 0; flags H = hidden, R = read-only.
         ' A designer string "N,...,Columns:..." sets only the column count N.
-        Public Property ColumnInfo As String
-            Get
-                Return _colInfo
-            End Get
+        Public WriteOnly Property ColumnInfo As String
             Set(value As String)
-                _colInfo = value
                 If String.IsNullOrEmpty(value) Then Return
                 Dim n As Integer
                 If value.Contains("Columns:") Then
@@ -356,7 +352,7 @@ Namespace C1.Win.C1FlexGrid
             Rows.L.RemoveRange(Rows.Fixed, data.Count)
             Rows.L.AddRange(data)
             Invalidate()
-            RaiseEvent AfterSort(Me, New SortColEventArgs(c))
+            RaiseEvent AfterSort(Me, New SortColEventArgs())
         End Sub
 
         Private Shared Function Compare(a As Object, b As Object) As Integer
@@ -509,7 +505,7 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Private Sub _ed_KeyDown(sender As Object, e As KeyEventArgs) Handles _ed.KeyDown
-            Dim ke As New KeyEditEventArgs(_er, _ec, e.KeyData)
+            Dim ke As New KeyEditEventArgs(e.KeyData)
             RaiseEvent KeyDownEdit(Me, ke)
             If ke.Handled OrElse _er < 0 Then e.SuppressKeyPress = True : Return
             Select Case e.KeyCode

@@ -53,7 +53,6 @@ Namespace C1.Win.C1FlexGrid
         All
     End Enum
     <Flags> Public Enum FileFlags
-        None = 0
         IncludeFixedCells = 1
         VisibleOnly = 2
         SaveMergedRanges = 4
@@ -263,20 +262,13 @@ Namespace C1.Win.C1FlexGrid
 
     Public Class KeyEditEventArgs
         Inherits KeyEventArgs
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Col As Integer
-        Public Sub New(row As Integer, col As Integer, keyData As Keys)
+        Public Sub New(keyData As Keys)
             MyBase.New(keyData)
-            Me.Row = row : Me.Col = col
         End Sub
     End Class
 
     Public Class SortColEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Col As Integer
-        Public Sub New(col As Integer)
-            Me.Col = col
-        End Sub
     End Class
 
     Public Class OwnerDrawCellEventArgs
