@@ -301,10 +301,7 @@ Namespace C1.Win.C1FlexGrid
             Invalidate()
         End Sub
 
-        Public Property TopRow As Integer
-            Get
-                Return _top
-            End Get
+        Public WriteOnly Property TopRow As Integer
             Set(value As Integer)
                 _top = Math.Max(Rows.Fixed, Math.Min(value, Rows.Count - 1))
                 UpdateScroll()

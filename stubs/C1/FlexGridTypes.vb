@@ -208,12 +208,10 @@ Namespace C1.Win.C1FlexGrid
                 Return L(index)
             End Get
         End Property
-        Public Function Add() As Row
-            Dim r As New Row()
-            L.Add(r)
+        Public Sub Add()
+            L.Add(New Row())
             G.Changed()
-            Return r
-        End Function
+        End Sub
         Public Sub Remove(index As Integer)
             RemoveRange(index, 1)
         End Sub
