@@ -53,7 +53,6 @@ Namespace C1.Win.C1FlexGrid
         All
     End Enum
     <Flags> Public Enum FileFlags
-        None = 0
         IncludeFixedCells = 1
         VisibleOnly = 2
         SaveMergedRanges = 4
@@ -209,12 +208,10 @@ Namespace C1.Win.C1FlexGrid
                 Return L(index)
             End Get
         End Property
-        Public Function Add() As Row
-            Dim r As New Row()
-            L.Add(r)
+        Public Sub Add()
+            L.Add(New Row())
             G.Changed()
-            Return r
-        End Function
+        End Sub
         Public Sub Remove(index As Integer)
             RemoveRange(index, 1)
         End Sub
@@ -263,20 +260,13 @@ Namespace C1.Win.C1FlexGrid
 
     Public Class KeyEditEventArgs
         Inherits KeyEventArgs
-        Public ReadOnly Property Row As Integer
-        Public ReadOnly Property Col As Integer
-        Public Sub New(row As Integer, col As Integer, keyData As Keys)
+        Public Sub New(keyData As Keys)
             MyBase.New(keyData)
-            Me.Row = row : Me.Col = col
         End Sub
     End Class
 
     Public Class SortColEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Col As Integer
-        Public Sub New(col As Integer)
-            Me.Col = col
-        End Sub
     End Class
 
     Public Class OwnerDrawCellEventArgs
