@@ -4,7 +4,6 @@ Public Class SqlParam
     Public Name As String
     Public TypeName As String
     Public Value As Object
-    Public IsOutput As Boolean
 End Class
 
 Public Class SqlColumn

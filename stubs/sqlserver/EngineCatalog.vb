@@ -1,5 +1,5 @@
 ' Stands in for SQL Server's system catalog and DDL: tables (declared types, IDENTITY, keys, defaults),
-' views, procedures and triggers, kept in the SQLite file (table __tsql_obj) beside the data.
+' procedures and triggers, kept in the SQLite file (table __tsql_obj) beside the data.
 Imports Microsoft.SqlServer.TransactSql.ScriptDom
 Imports Mono.Data.Sqlite
 
@@ -7,7 +7,7 @@ Friend Class CCol
     Public Name As String, T As TT, Nullable As Boolean = True, Ident As Boolean, Dflt As String
 End Class
 Friend Class CTable
-    Public Name As String, Cols As New List(Of CCol), Ident As CCol, IdentOffset As Long
+    Public Name As String, Cols As New List(Of CCol), Ident As CCol
     Public Function Col(n As String) As CCol
         Return Cols.Find(Function(c) Tr.Eq(c.Name, n))
     End Function
@@ -40,7 +40,6 @@ Friend Class Catalog
                         .Def = If(r.IsDBNull(3), Nothing, r.GetString(3)), .Extra = If(r.IsDBNull(4), "", r.GetString(4))}
                     If o.Kind = "U" Then
                         If Not c.Tables.ContainsKey(o.Name) Then c.Tables(o.Name) = New CTable With {.Name = o.Name}
-                        c.Tables(o.Name).IdentOffset = If(o.Def Is Nothing, 0, CLng(o.Def))
                     ElseIf o.Kind = "C" Then
                         If Not c.Tables.ContainsKey(o.Parent) Then c.Tables(o.Parent) = New CTable With {.Name = o.Parent}
                         Dim col As New CCol With {.Name = o.Name, .T = TT.Parse(o.Def), .Nullable = o.Extra.Contains("N"), .Ident = o.Extra.Contains("I"), .Dflt = If(r.IsDBNull(5), Nothing, r.GetString(5))}
@@ -71,7 +70,7 @@ Partial Friend Class Eng
         CatChanged()
     End Sub
     Private Sub NewName(n As String)
-        If Cat.Table(n) IsNot Nothing OrElse Cat.Obj(n, "V", "P", "TR", "PK", "UQ", "IX") IsNot Nothing Then
+        If Cat.Table(n) IsNot Nothing OrElse Cat.Obj(n, "P", "TR", "PK", "UQ", "IX") IsNot Nothing Then
             Throw New SqlErr(2714, "There is already an object named '" & n & "' in the database.")
         End If
     End Sub
@@ -87,36 +86,29 @@ Partial Friend Class Eng
         If ct.Definition Is Nothing OrElse name.StartsWith("#") Then Throw Tr.NotSup(ct)
         NewName(name)
         Dim keys As New List(Of (Kind As String, Name As String, Cols As List(Of String)))
-        Dim cols As New List(Of CCol), seed As Long = 1
+        Dim cols As New List(Of CCol)
         For Each cd In ct.Definition.ColumnDefinitions
             Dim c As New CCol With {.Name = Tr.Nm(cd.ColumnIdentifier.Value), .T = TT.FromDom(cd.DataType, 1), .Ident = cd.IdentityOptions IsNot Nothing}
-            If c.Ident Then
-                c.Nullable = False
-                If cd.IdentityOptions.IdentitySeed IsNot Nothing Then seed = CLng(New Tr(Me).X(cd.IdentityOptions.IdentitySeed, New Scope).CVal)
-            End If
+            If c.Ident Then c.Nullable = False
             For Each k In cd.Constraints
                 If TypeOf k Is NullableConstraintDefinition Then c.Nullable = DirectCast(k, NullableConstraintDefinition).Nullable
                 If TypeOf k Is UniqueConstraintDefinition Then
                     Dim u = DirectCast(k, UniqueConstraintDefinition)
                     keys.Add((If(u.IsPrimaryKey, "PK", "UQ"), u.ConstraintIdentifier?.Value, New List(Of String) From {c.Name}))
                 End If
-                If TypeOf k Is DefaultConstraintDefinition Then c.Dflt = DefaultSql(DirectCast(k, DefaultConstraintDefinition).Expression, c.T)
             Next
             If cd.DefaultConstraint IsNot Nothing Then c.Dflt = DefaultSql(cd.DefaultConstraint.Expression, c.T)
             cols.Add(c)
         Next
         For Each k In ct.Definition.TableConstraints
-            If TypeOf k Is UniqueConstraintDefinition Then
-                Dim u = DirectCast(k, UniqueConstraintDefinition)
-                keys.Add((If(u.IsPrimaryKey, "PK", "UQ"), u.ConstraintIdentifier?.Value, u.Columns.Select(Function(x) ColName(x.Column)).ToList()))
-            ElseIf TypeOf k Is DefaultConstraintDefinition Then
-                Dim d = DirectCast(k, DefaultConstraintDefinition)
-                Dim c = cols.Find(Function(x) Tr.Eq(x.Name, d.Column.Value))
-                c.Dflt = DefaultSql(d.Expression, c.T)
-            End If
+            If Not TypeOf k Is UniqueConstraintDefinition Then Throw Tr.NotSup(k)
+            Dim u = DirectCast(k, UniqueConstraintDefinition)
+            keys.Add((If(u.IsPrimaryKey, "PK", "UQ"), u.ConstraintIdentifier?.Value, u.Columns.Select(Function(x) ColName(x.Column)).ToList()))
         Next
         Dim pk = keys.Find(Function(k) k.Kind = "PK")
+        ' an IDENTITY column must be the table's one-column primary key (SQLite's AUTOINCREMENT rowid)
         Dim rowidIdent = pk.Cols IsNot Nothing AndAlso pk.Cols.Count = 1 AndAlso cols.Exists(Function(c) c.Ident AndAlso Tr.Eq(c.Name, pk.Cols(0)))
+        If cols.Exists(Function(c) c.Ident) AndAlso Not rowidIdent Then Throw Tr.NotSup(ct)
         Dim parts As New List(Of String)
         For Each c In cols
             If pk.Cols IsNot Nothing AndAlso pk.Cols.Exists(Function(x) Tr.Eq(x, c.Name)) Then c.Nullable = False
@@ -131,13 +123,7 @@ Partial Friend Class Eng
             parts.Add(If(k.Kind = "PK", "PRIMARY KEY (", "UNIQUE (") & String.Join(", ", k.Cols.Select(Function(x) Tr.Q(cols.Find(Function(c) Tr.Eq(c.Name, x)).Name))) & ")")
         Next
         Raw("CREATE TABLE " & Tr.Q(name) & " (" & String.Join(", ", parts) & ")")
-        Dim ic = cols.Find(Function(c) c.Ident)
-        If ic IsNot Nothing AndAlso rowidIdent AndAlso seed <> 1 Then Raw("INSERT INTO sqlite_sequence(name, seq) VALUES (" & Lit(name) & ", " & (seed - 1) & ")")
-        If ic IsNot Nothing AndAlso Not rowidIdent Then
-            Raw("CREATE TRIGGER " & Tr.Q("__ident_" & name) & " AFTER INSERT ON " & Tr.Q(name) & " WHEN NEW." & Tr.Q(ic.Name) & " IS NULL BEGIN UPDATE " & Tr.Q(name) &
-                " SET " & Tr.Q(ic.Name) & " = NEW.rowid + " & (seed - 1) & " WHERE rowid = NEW.rowid; END")
-        End If
-        Meta(name, "U", Nothing, If(ic IsNot Nothing AndAlso Not rowidIdent, (seed - 1).ToString(), "0"))
+        Meta(name, "U", Nothing, "0")
         For i = 0 To cols.Count - 1
             Meta(cols(i).Name, "C", name, cols(i).T.Code(), i, If(cols(i).Nullable, "N", "") & If(cols(i).Ident, "I", ""), cols(i).Dflt)
         Next
@@ -150,9 +136,6 @@ Partial Friend Class Eng
         While TypeOf e Is ParenthesisExpression
             e = DirectCast(e, ParenthesisExpression).Expression
         End While
-        If (TypeOf e Is FunctionCall AndAlso {"GETDATE", "SYSDATETIME", "CURRENT_TIMESTAMP"}.Contains(DirectCast(e, FunctionCall).FunctionName.Value.ToUpperInvariant())) OrElse TypeOf e Is ParameterlessCall Then
-            Return If(t.N = "date", "(date('now','localtime') || ' 00:00:00.000')", "(strftime('%Y-%m-%d %H:%M:%f','now','localtime'))")
-        End If
         Dim x = New Tr(Me).X(e, New Scope)
         If Not x.IsConst Then Throw Tr.NotSup(e)
         Return Lit(Cv(x.CVal, x.T, t, -1, True))
@@ -169,54 +152,17 @@ Partial Friend Class Eng
 
     Private Sub CreateModule(s As TSqlStatement)
         Dim def = DefText(s)
-        Select Case True
-            Case TypeOf s Is ViewStatementBody
-                Dim v = DirectCast(s, ViewStatementBody), n = Tr.Nm(v.SchemaObjectName.BaseIdentifier.Value)
-                If TypeOf s Is AlterViewStatement OrElse TypeOf s Is CreateOrAlterViewStatement Then DropObj(n, "V") Else NewName(n)
-                Call New Tr(Me).Query(v.SelectStatement.QueryExpression, Nothing, v.Columns.Select(Function(i) Tr.Nm(i.Value)).ToList())
-                Meta(n, "V", Nothing, def)
-            Case TypeOf s Is ProcedureStatementBody
-                Dim n = Tr.Nm(DirectCast(s, ProcedureStatementBody).ProcedureReference.Name.BaseIdentifier.Value)
-                If TypeOf s Is CreateProcedureStatement Then NewName(n) Else DropObj(n, "P")
-                Meta(n, "P", Nothing, def)
-            Case TypeOf s Is TriggerStatementBody
-                Dim t = DirectCast(s, TriggerStatementBody), n = Tr.Nm(t.Name.BaseIdentifier.Value)
-                Dim tb = Cat.Table(t.TriggerObject.Name.BaseIdentifier.Value)
-                If t.TriggerType = TriggerType.InsteadOf OrElse tb Is Nothing Then Throw Tr.NotSup(s)
-                If TypeOf s Is CreateTriggerStatement Then NewName(n) Else DropObj(n, "TR")
-                Meta(n, "TR", tb.Name, def, 0, String.Join(",", t.TriggerActions.Select(Function(a) a.TriggerActionType.ToString().ToUpperInvariant())))
-        End Select
+        If TypeOf s Is CreateProcedureStatement Then
+            Dim n = Tr.Nm(DirectCast(s, ProcedureStatementBody).ProcedureReference.Name.BaseIdentifier.Value)
+            NewName(n)
+            Meta(n, "P", Nothing, def)
+        Else
+            Dim t = DirectCast(s, TriggerStatementBody), n = Tr.Nm(t.Name.BaseIdentifier.Value)
+            Dim tb = Cat.Table(t.TriggerObject.Name.BaseIdentifier.Value)
+            Dim evs = t.TriggerActions.Select(Function(a) a.TriggerActionType.ToString().ToUpperInvariant()).ToList()
+            If t.TriggerType = TriggerType.InsteadOf OrElse tb Is Nothing OrElse evs.Contains("UPDATE") Then Throw Tr.NotSup(s)
+            NewName(n)
+            Meta(n, "TR", tb.Name, def, 0, String.Join(",", evs))
+        End If
     End Sub
-
-    Private Sub DropObj(n As String, kind As String)
-        MetaCmd("DELETE FROM __tsql_obj WHERE name = @p0 AND kind = @p1", Tr.Nm(n), kind)
-    End Sub
-
-    Private Sub Drop(d As DropObjectsStatement)
-        Dim kind = If(TypeOf d Is DropTableStatement, "U", If(TypeOf d Is DropViewStatement, "V", If(TypeOf d Is DropProcedureStatement, "P", If(TypeOf d Is DropTriggerStatement, "TR", Nothing))))
-        If kind Is Nothing Then Throw Tr.NotSup(d)
-        For Each o In d.Objects
-            Dim n = Tr.Nm(o.BaseIdentifier.Value)
-            Dim exists = If(kind = "U", Cat.Table(n) IsNot Nothing, Cat.Obj(n, kind) IsNot Nothing)
-            If Not exists Then
-                If d.IsIfExists Then Continue For
-                Throw New SqlErr(3701, "Cannot drop the " & {"table", "view", "procedure", "trigger"}(Array.IndexOf({"U", "V", "P", "TR"}, kind)) & " '" & n & "', because it does not exist or you do not have permission.")
-            End If
-            If kind = "U" Then
-                n = Cat.Table(n).Name
-                Raw("DROP TABLE " & Tr.Q(n))
-                MetaCmd("DELETE FROM __tsql_obj WHERE (kind = 'U' AND name = @p0) OR parent = @p0", n)
-            Else
-                DropObj(n, kind)
-            End If
-        Next
-    End Sub
-
-    Public Function ObjectId(n As String) As Object
-        n = n.Split("."c).Last().Trim("["c, "]"c, " "c)
-        Dim i = Cat.Tables.Keys.ToList().FindIndex(Function(k) Tr.Eq(k, n))
-        If i >= 0 Then Return 1000 + i
-        i = Cat.Objs.FindIndex(Function(o) Tr.Eq(o.Name, n))
-        Return If(i >= 0, CObj(100000 + i), Nothing)
-    End Function
 End Class

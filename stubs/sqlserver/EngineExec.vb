@@ -14,27 +14,25 @@ End Class
 Friend Class Frame
     Public Vars As New Dictionary(Of String, VarSlot)(StringComparer.OrdinalIgnoreCase)
     Public Cache As New Dictionary(Of TSqlFragment, Plan)
-    Public ScopeIdent As Object, Trig As TrigCtx, Text As String, RetVal As Long
+    Public ScopeIdent As Object, Trig As TrigCtx, Text As String
 End Class
 Friend Class Cur
     Public Sel As SelectStatement, Rows As List(Of Object()), Cols As List(Of SCol), Pos As Integer, IsOpen As Boolean
 End Class
 Friend Class Arg
-    Public Name As String, V As Object, T As TT, IsOut As Boolean, OutVar As String, Param As String
+    Public Name As String, V As Object, T As TT
 End Class
 
 Partial Friend Class Eng
     Public Cn As SqliteConnection, DbPath As String, CatalogName As String
     Public Out As New List(Of Object), Fr As New Frame
-    Public NoCount, FmtOnly As Boolean, IdentInsert As String
-    Public RowCount As Long, FetchStatus As Long = -1, LastIdent As Object
+    Public NoCount As Boolean, FetchStatus As Long = -1
     Public TranCount As Integer, BatchTx As Boolean
     Private ReadOnly Cursors As New Dictionary(Of String, Cur)(StringComparer.OrdinalIgnoreCase)
     Private StmtNow As String, CurLine As Integer, TrigDepth As Integer
     Private Shared ReadOnly Cats As New Dictionary(Of String, Catalog)
     Private Shared ReadOnly CreateLock As New Object
     Private Shared Registered As Boolean
-    Private Const Brk = 1, Cont = 2, Ret = 3
 
     Public Sub New(folder As String, script As String, catalog As String)
         CatalogName = catalog
@@ -172,51 +170,20 @@ Partial Friend Class Eng
         Return v.T
     End Function
     Public Shared Function GlobalType(n As String) As TT
-        Select Case n
-            Case "@@FETCH_STATUS", "@@ROWCOUNT", "@@TRANCOUNT", "@@ERROR", "@@SPID", "@@DATEFIRST" : Return TT.Int
-            Case "@@IDENTITY" : Return New TT("decimal", 0, 38, 0)
-            Case "@@VERSION", "@@SERVERNAME", "@@LANGUAGE", "@@SERVICENAME" : Return TT.Str(128)
-        End Select
+        If n = "@@FETCH_STATUS" Then Return TT.Int
         Throw New SqlErr(137, "Must declare the scalar variable """ & n & """.")
     End Function
     Private Function BindVal(n As String) As Object
         Select Case n.ToUpperInvariant()
             Case "@@NOW" : Return StmtNow
             Case "@@FETCH_STATUS" : Return FetchStatus
-            Case "@@ROWCOUNT" : Return RowCount
-            Case "@@TRANCOUNT" : Return CLng(TranCount)
-            Case "@@ERROR" : Return 0L
-            Case "@@SPID" : Return 51L
-            Case "@@DATEFIRST" : Return 7L
-            Case "@@IDENTITY" : Return LastIdent
             Case "@@SCOPE_IDENTITY" : Return Fr.ScopeIdent
-            Case "@@VERSION" : Return "Microsoft SQL Server (stand-in on SQLite)"
-            Case "@@SERVERNAME", "@@SERVICENAME" : Return "MSSQLSERVER"
-            Case "@@LANGUAGE" : Return "us_english"
         End Select
         Return Fr.Vars(n).V
     End Function
-    Private Sub SetVar(n As String, kind As AssignmentKind, v As Object, t As TT)
+    Private Sub SetVar(n As String, v As Object, t As TT)
         Dim s As VarSlot = Nothing
         If Not Fr.Vars.TryGetValue(n, s) Then Throw New SqlErr(137, "Must declare the scalar variable """ & n & """.")
-        If kind <> AssignmentKind.Equals Then
-            If s.V Is Nothing OrElse v Is Nothing Then
-                v = Nothing
-            ElseIf s.T.IsStr() AndAlso kind = AssignmentKind.AddEquals Then
-                v = CStr(s.V) & CStr(Cv(v, t, TT.Str(-1)))
-            Else
-                Dim a = CDbl(s.V), b = CDbl(Cv(v, t, TT.Float))
-                Select Case kind
-                    Case AssignmentKind.AddEquals : a += b
-                    Case AssignmentKind.SubtractEquals : a -= b
-                    Case AssignmentKind.MultiplyEquals : a *= b
-                    Case AssignmentKind.DivideEquals : a = If(s.T.IsInt(), Math.Truncate(a / b), a / b)
-                    Case Else : Throw New SqlErr(40000, "Assignment " & kind.ToString() & " is not supported.")
-                End Select
-                v = a
-            End If
-            t = If(v Is Nothing OrElse TypeOf v Is String, s.T, TT.Float)
-        End If
         s.V = Cv(v, t, s.T)
     End Sub
 
@@ -243,7 +210,6 @@ Partial Friend Class Eng
         Return CLng(Rows(p.Sql, p.Binds)(0)(0)) = 1
     End Function
     Private Sub Done(n As Long)
-        RowCount = n
         Out.Add(New SqlDone With {.HasCount = Not NoCount, .RowCount = n})
     End Sub
     Private Function ResultRows(p As Plan, raw As List(Of Object())) As List(Of Object())
@@ -261,11 +227,9 @@ Partial Friend Class Eng
             rs.Columns.Add(New SqlColumn With {.Name = c.Name, .TypeName = n, .MaxLength = If(t.IsStr(), If(t.L < 0 OrElse t.L > 4000, -1, Math.Max(1, t.L)), 0),
                            .Precision = If(t.N = "decimal", t.P, If(t.N = "money", CByte(19), CByte(0))), .Scale = If(t.N = "decimal", t.S, If(t.N = "money", CByte(4), CByte(0)))})
         Next
-        If Not FmtOnly Then
-            For Each r In rows
-                rs.Rows.Add(r.Select(Function(v, i) ToNet(v, cols(i).T)).ToArray())
-            Next
-        End If
+        For Each r In rows
+            rs.Rows.Add(r.Select(Function(v, i) ToNet(v, cols(i).T)).ToArray())
+        Next
         Out.Add(rs)
     End Sub
 
@@ -300,25 +264,14 @@ Partial Friend Class Eng
                     ExecList(b.Statements)
                 Next
             End Sub)
-        If params IsNot Nothing Then
-            For Each p In params.Where(Function(x) x.IsOutput)
-                p.Value = ToNet(Fr.Vars(p.Name).V, Fr.Vars(p.Name).T)
-            Next
-        End If
         Return Out
     End Function
 
     Public Function ExecProc(name As String, params As List(Of SqlParam)) As List(Of Object)
         Out = New List(Of Object)
         Fr = New Frame
-        Dim args = If(params, New List(Of SqlParam)).Select(Function(p) New Arg With {.Name = p.Name, .V = FromNet(p.Value), .T = NetType(p.Value), .IsOut = p.IsOutput}).ToList()
-        Dim f As Frame = Nothing
-        Run(Sub() f = RunProc(name, args))
-        If f IsNot Nothing AndAlso params IsNot Nothing Then
-            For i = 0 To params.Count - 1
-                If params(i).IsOutput AndAlso args(i).Param IsNot Nothing Then params(i).Value = ToNet(f.Vars(args(i).Param).V, f.Vars(args(i).Param).T)
-            Next
-        End If
+        Dim args = If(params, New List(Of SqlParam)).Select(Function(p) New Arg With {.Name = p.Name, .V = FromNet(p.Value), .T = NetType(p.Value)}).ToList()
+        Run(Sub() RunProc(name, args))
         Return Out
     End Function
 
@@ -354,19 +307,17 @@ Partial Friend Class Eng
     End Sub
     Public Sub Reset()
         If TranCount > 0 Then RollbackTran()
-        NoCount = False : FmtOnly = False : IdentInsert = Nothing : LastIdent = Nothing : RowCount = 0 : FetchStatus = -1
+        NoCount = False : FetchStatus = -1
         Cursors.Clear()
     End Sub
 
-    Private Function ExecList(l As IList(Of TSqlStatement)) As Integer
+    Private Sub ExecList(l As IList(Of TSqlStatement))
         For Each s In l
-            Dim r = ExecStmt(s)
-            If r <> 0 Then Return r
+            ExecStmt(s)
         Next
-        Return 0
-    End Function
+    End Sub
 
-    Private Function ExecStmt(s As TSqlStatement) As Integer
+    Private Sub ExecStmt(s As TSqlStatement)
         If TrigDepth = 0 AndAlso Fr.Trig Is Nothing Then CurLine = s.StartLine
         StmtNow = NormDate(DateTime.Now)
         CurKind = Nothing
@@ -383,16 +334,15 @@ Partial Friend Class Eng
                     If d.Value IsNot Nothing Then
                         Dim t As TT = Nothing
                         Dim v = Eval(d.Value, t)
-                        SetVar(n, AssignmentKind.Equals, v, t)
+                        SetVar(n, v, t)
                     End If
                 Next
             Case TypeOf s Is SetVariableStatement
                 Dim sv = DirectCast(s, SetVariableStatement)
-                If sv.Expression Is Nothing Then Throw Tr.NotSup(s)
+                If sv.Expression Is Nothing OrElse sv.AssignmentKind <> AssignmentKind.Equals Then Throw Tr.NotSup(s)
                 Dim t As TT = Nothing
                 Dim v = Eval(sv.Expression, t)
-                SetVar(sv.Variable.Name, sv.AssignmentKind, v, t)
-                RowCount = 1
+                SetVar(sv.Variable.Name, v, t)
             Case TypeOf s Is SelectStatement
                 Dim ss = DirectCast(s, SelectStatement)
                 If ss.Into IsNot Nothing OrElse ss.WithCtesAndXmlNamespaces IsNot Nothing Then Throw Tr.NotSup(s)
@@ -401,7 +351,7 @@ Partial Friend Class Eng
                 If p.Assign.Count > 0 Then
                     If rr.Count > 0 Then
                         For i = 0 To p.Assign.Count - 1
-                            SetVar(p.Assign(i), p.Kinds(i), rr.Last()(i), p.Cols(i).T)
+                            SetVar(p.Assign(i), rr.Last()(i), p.Cols(i).T)
                         Next
                     End If
                 Else
@@ -414,84 +364,44 @@ Partial Friend Class Eng
                                        If TypeOf s Is UpdateStatement Then Return x.UpdatePlan(DirectCast(s, UpdateStatement))
                                        Return x.DeletePlan(DirectCast(s, DeleteStatement))
                                    End Function)
-                If FmtOnly Then Return 0
                 Done(RunDml(p))
             Case TypeOf s Is IfStatement
                 Dim i = DirectCast(s, IfStatement)
-                If Test(i.Predicate) Then Return ExecStmt(i.ThenStatement)
-                If i.ElseStatement IsNot Nothing Then Return ExecStmt(i.ElseStatement)
+                If Test(i.Predicate) Then
+                    ExecStmt(i.ThenStatement)
+                ElseIf i.ElseStatement IsNot Nothing Then
+                    ExecStmt(i.ElseStatement)
+                End If
             Case TypeOf s Is WhileStatement
                 Dim w = DirectCast(s, WhileStatement)
                 While Test(w.Predicate)
-                    Dim r = ExecStmt(w.Statement)
-                    If r = Brk Then Exit While
-                    If r = Ret Then Return r
+                    ExecStmt(w.Statement)
                 End While
             Case TypeOf s Is BeginEndBlockStatement
-                Return ExecList(DirectCast(s, BeginEndBlockStatement).StatementList.Statements)
-            Case TypeOf s Is BreakStatement : Return Brk
-            Case TypeOf s Is ContinueStatement : Return Cont
-            Case TypeOf s Is ReturnStatement
-                Dim e = DirectCast(s, ReturnStatement).Expression
-                If e IsNot Nothing Then
-                    Dim t As TT = Nothing
-                    Fr.RetVal = CLng(If(Cv(Eval(e, t), t, TT.Int), 0L))
-                End If
-                Return Ret
+                ExecList(DirectCast(s, BeginEndBlockStatement).StatementList.Statements)
             Case TypeOf s Is PrintStatement
                 Dim t As TT = Nothing
                 Dim v = Cv(Eval(DirectCast(s, PrintStatement).Expression, t), t, TT.Str(8000))
                 Out.Add(New SqlMessage With {.Number = 0, .Severity = 0, .Text = If(CStr(v), ""), .LineNumber = CurLine})
-                RowCount = 0
-            Case TypeOf s Is RaiseErrorStatement
-                Dim r = DirectCast(s, RaiseErrorStatement), t As TT = Nothing
-                Dim msg = CStr(Cv(Eval(r.FirstParameter, t), t, TT.Str(2047)))
-                Dim sev = CInt(Cv(Eval(r.SecondParameter, t), t, TT.Int))
-                For Each o In r.OptionalParameters
-                    Dim ov = CStr(Cv(Eval(o, t), t, TT.Str(4000)))
-                    msg = New Regex("%[-+ 0#]*\d*[sdiuxXo]").Replace(msg, ov.Replace("$", "$$"), 1)
-                Next
-                Out.Add(New SqlMessage With {.IsError = sev > 10, .Number = 50000, .Severity = CByte(Math.Min(sev, 16)), .Text = msg, .LineNumber = CurLine})
-            Case TypeOf s Is ThrowStatement
-                Dim th = DirectCast(s, ThrowStatement), t As TT = Nothing
-                If th.ErrorNumber Is Nothing Then Throw Tr.NotSup(s)
-                Throw New SqlErr(CInt(Cv(Eval(th.ErrorNumber, t), t, TT.Int)), CStr(Cv(Eval(th.Message, t), t, TT.Str(2048))))
             Case TypeOf s Is PredicateSetStatement
                 Dim ps = DirectCast(s, PredicateSetStatement)
-                If ps.Options.HasFlag(SetOptions.NoCount) Then NoCount = ps.IsOn
-                If ps.Options.HasFlag(SetOptions.FmtOnly) Then FmtOnly = ps.IsOn
-            Case TypeOf s Is SetIdentityInsertStatement
-                Dim si = DirectCast(s, SetIdentityInsertStatement)
-                IdentInsert = If(si.IsOn, Tr.Nm(si.Table.BaseIdentifier.Value), Nothing)
+                If ps.Options <> SetOptions.NoCount Then Throw Tr.NotSup(s)
+                NoCount = ps.IsOn
             Case TypeOf s Is DeclareCursorStatement
                 Dim dc = DirectCast(s, DeclareCursorStatement)
                 If Cursors.ContainsKey(dc.Name.Value) Then Throw New SqlErr(16915, "A cursor with the name '" & dc.Name.Value & "' already exists.")
                 Cursors(dc.Name.Value) = New Cur With {.Sel = dc.CursorDefinition.Select}
             Case TypeOf s Is CursorStatement
-                Return CursorOp(DirectCast(s, CursorStatement))
-            Case TypeOf s Is BeginTransactionStatement : BeginTran()
-            Case TypeOf s Is CommitTransactionStatement
-                CommitTran()
-                If TranCount = 0 Then Raw("BEGIN IMMEDIATE") : BatchTx = True
-            Case TypeOf s Is RollbackTransactionStatement
-                RollbackTran()
-                Raw("BEGIN IMMEDIATE") : BatchTx = True
-            Case TypeOf s Is ExecuteStatement
-                ExecStatement(DirectCast(s, ExecuteStatement))
+                CursorOp(DirectCast(s, CursorStatement))
             Case TypeOf s Is CreateTableStatement : CreateTable(DirectCast(s, CreateTableStatement))
             Case TypeOf s Is CreateIndexStatement : CreateIndex(DirectCast(s, CreateIndexStatement))
-            Case TypeOf s Is ViewStatementBody, TypeOf s Is ProcedureStatementBody, TypeOf s Is TriggerStatementBody : CreateModule(s)
-            Case TypeOf s Is DropObjectsStatement : Drop(DirectCast(s, DropObjectsStatement))
-            Case TypeOf s Is UseStatement, TypeOf s Is CreateDatabaseStatement, TypeOf s Is AlterDatabaseStatement, TypeOf s Is SetTransactionIsolationLevelStatement,
-                 TypeOf s Is SetCommandStatement, TypeOf s Is SetTextSizeStatement, TypeOf s Is SetRowCountStatement, TypeOf s Is SetStatisticsStatement,
-                 TypeOf s Is SetErrorLevelStatement, TypeOf s Is SetOnOffStatement, TypeOf s Is SaveTransactionStatement
+            Case TypeOf s Is CreateProcedureStatement, TypeOf s Is CreateTriggerStatement : CreateModule(s)
             Case Else
                 Throw Tr.NotSup(s)
         End Select
-        Return 0
-    End Function
+    End Sub
 
-    Private Function CursorOp(s As CursorStatement) As Integer
+    Private Sub CursorOp(s As CursorStatement)
         Dim n = s.Cursor.Name.Value, c As Cur = Nothing
         If Not Cursors.TryGetValue(n, c) Then Throw New SqlErr(16916, "A cursor with the name '" & n & "' does not exist.")
         Select Case True
@@ -500,40 +410,17 @@ Partial Friend Class Eng
                 Dim p = GetPlan(c.Sel, Function(x) x.Query(c.Sel.QueryExpression, Nothing))
                 c.Rows = ResultRows(p, Rows(p.Sql, p.Binds))
                 c.Cols = p.Cols : c.Pos = -1 : c.IsOpen = True
-                RowCount = 0
             Case TypeOf s Is FetchCursorStatement
                 If Not c.IsOpen Then Throw New SqlErr(16917, "Cursor is not open.")
-                Dim f = DirectCast(s, FetchCursorStatement), o = If(f.FetchType Is Nothing, FetchOrientation.Next, f.FetchType.Orientation)
-                Dim off = 0L
-                If f.FetchType?.RowOffset IsNot Nothing Then
-                    Dim t As TT = Nothing
-                    off = CLng(Cv(Eval(f.FetchType.RowOffset, t), t, TT.Int))
-                End If
-                Select Case o
-                    Case FetchOrientation.Prior : c.Pos -= 1
-                    Case FetchOrientation.First : c.Pos = 0
-                    Case FetchOrientation.Last : c.Pos = c.Rows.Count - 1
-                    Case FetchOrientation.Absolute : c.Pos = CInt(If(off < 0, c.Rows.Count + off, off - 1))
-                    Case FetchOrientation.Relative : c.Pos += CInt(off)
-                    Case Else : c.Pos += 1
-                End Select
-                If c.Pos < 0 OrElse c.Pos >= c.Rows.Count Then
-                    c.Pos = If(c.Pos < 0, -1, c.Rows.Count)
-                    FetchStatus = -1
-                    Return 0
-                End If
+                Dim f = DirectCast(s, FetchCursorStatement)
+                If (f.FetchType IsNot Nothing AndAlso f.FetchType.Orientation <> FetchOrientation.Next) OrElse f.IntoVariables.Count = 0 Then Throw Tr.NotSup(s)
+                c.Pos = Math.Min(c.Pos + 1, c.Rows.Count)
+                If c.Pos >= c.Rows.Count Then FetchStatus = -1 : Return
                 FetchStatus = 0
-                Dim row = c.Rows(c.Pos)
-                If f.IntoVariables.Count > 0 Then
-                    If f.IntoVariables.Count <> c.Cols.Count Then Throw New SqlErr(16924, "Cursorfetch: The number of variables declared in the INTO list must match that of selected columns.")
-                    For i = 0 To c.Cols.Count - 1
-                        SetVar(f.IntoVariables(i).Name, AssignmentKind.Equals, row(i), c.Cols(i).T)
-                    Next
-                    RowCount = 1
-                Else
-                    AddResult(c.Cols, New List(Of Object()) From {row})
-                    Done(1)
-                End If
+                If f.IntoVariables.Count <> c.Cols.Count Then Throw New SqlErr(16924, "Cursorfetch: The number of variables declared in the INTO list must match that of selected columns.")
+                For i = 0 To c.Cols.Count - 1
+                    SetVar(f.IntoVariables(i).Name, c.Rows(c.Pos)(i), c.Cols(i).T)
+                Next
             Case TypeOf s Is CloseCursorStatement
                 If Not c.IsOpen Then Throw New SqlErr(16917, "Cursor is not open.")
                 c.IsOpen = False
@@ -542,8 +429,7 @@ Partial Friend Class Eng
             Case Else
                 Throw Tr.NotSup(s)
         End Select
-        Return 0
-    End Function
+    End Sub
 
     ' ---------- data modification, identity, triggers ----------
     Private Function RunDml(p As Plan) As Long
@@ -553,7 +439,6 @@ Partial Friend Class Eng
             CurKind = p.Kind
             Dim n As Long, ins As List(Of Object()) = Nothing, del As List(Of Object()) = Nothing
             If trigs.Count > 0 Then
-                If p.Kind = "UPDATE" Then del = Rows(p.PreSql, p.Binds)
                 Dim rr = Rows(p.Sql & " RETURNING *", p.Binds)
                 n = rr.Count
                 If p.Kind = "DELETE" Then del = rr Else ins = rr
@@ -562,8 +447,7 @@ Partial Friend Class Eng
             End If
             If p.Kind = "INSERT" AndAlso p.Table.Ident IsNot Nothing AndAlso n > 0 Then
                 Dim id = Rows("SELECT last_insert_rowid()", New List(Of String))(0)(0)
-                Fr.ScopeIdent = CLng(id) + p.Table.IdentOffset
-                LastIdent = Fr.ScopeIdent
+                Fr.ScopeIdent = CLng(id)
             End If
             For Each tg In trigs
                 FireTrigger(tg, p.Table, ins, del)
@@ -581,7 +465,7 @@ Partial Friend Class Eng
         If TrigDepth >= 32 Then Throw New SqlErr(217, "Maximum stored procedure, function, trigger, or view nesting level exceeded (limit 32).")
         TrigDepth += 1
         Dim names = {"__ins" & TrigDepth, "__del" & TrigDepth}, sets = {ins, del}
-        Dim saveFr = Fr, saveNc = NoCount, saveRc = RowCount
+        Dim saveFr = Fr, saveNc = NoCount
         Try
             For k = 0 To 1
                 Raw("CREATE TEMP TABLE " & Tr.Q(names(k)) & " (" & String.Join(", ", tb.Cols.Select(Function(c) Tr.Q(c.Name) & " " & c.T.Affinity() & If(c.T.IsStr(), " COLLATE TSQL", ""))) & ")")
@@ -600,7 +484,7 @@ Partial Friend Class Eng
             Fr = New Frame With {.Text = tg.Def, .Trig = New TrigCtx With {.Table = tb, .Ins = names(0), .Del = names(1)}}
             ExecList(st.StatementList.Statements)
         Finally
-            Fr = saveFr : NoCount = saveNc : RowCount = saveRc
+            Fr = saveFr : NoCount = saveNc
             For Each n In names
                 Raw("DROP TABLE IF EXISTS temp." & Tr.Q(n))
             Next
@@ -609,49 +493,22 @@ Partial Friend Class Eng
     End Sub
 
     ' ---------- procedures ----------
-    Private Function RunProc(name As String, args As List(Of Arg)) As Frame
+    Private Sub RunProc(name As String, args As List(Of Arg))
         Dim o = Cat.Obj(Tr.Nm(name.Split("."c).Last().Trim("["c, "]"c)), "P")
         If o Is Nothing Then Throw New SqlErr(2812, "Could not find stored procedure '" & name & "'.")
         Dim ps = DirectCast(ParseDef(o.Def), ProcedureStatementBodyBase)
-        Dim f As New Frame With {.Text = o.Def}
         Dim save = Fr, saveNc = NoCount
-        Fr = f
+        Fr = New Frame With {.Text = o.Def}
         Try
-            For i = 0 To ps.Parameters.Count - 1
-                Dim pp = ps.Parameters(i), pn = pp.VariableName.Value, t = TT.FromDom(pp.DataType, 1)
-                Dim a = args.Find(Function(x) Not String.IsNullOrEmpty(x.Name) AndAlso String.Equals(x.Name, pn, StringComparison.OrdinalIgnoreCase))
-                If a Is Nothing AndAlso i < args.Count AndAlso String.IsNullOrEmpty(args(i).Name) Then a = args(i)
-                f.Vars(pn) = New VarSlot With {.T = t}
-                If a IsNot Nothing Then
-                    a.Param = pn
-                    f.Vars(pn).V = Cv(a.V, a.T, t)
-                ElseIf pp.Value IsNot Nothing Then
-                    Dim dt As TT = Nothing
-                    f.Vars(pn).V = Cv(Eval(pp.Value, dt), dt, t)
-                Else
-                    Throw New SqlErr(201, "Procedure or function '" & o.Name & "' expects parameter '" & pn & "', which was not supplied.")
-                End If
+            For Each pp In ps.Parameters
+                Dim pn = pp.VariableName.Value, t = TT.FromDom(pp.DataType, 1)
+                Dim a = args.Find(Function(x) String.Equals(x.Name, pn, StringComparison.OrdinalIgnoreCase))
+                If a Is Nothing Then Throw New SqlErr(201, "Procedure or function '" & o.Name & "' expects parameter '" & pn & "', which was not supplied.")
+                Fr.Vars(pn) = New VarSlot With {.T = t, .V = Cv(a.V, a.T, t)}
             Next
             ExecList(ps.StatementList.Statements)
         Finally
             Fr = save : NoCount = saveNc
         End Try
-        Return f
-    End Function
-
-    Private Sub ExecStatement(es As ExecuteStatement)
-        Dim ent = TryCast(es.ExecuteSpecification.ExecutableEntity, ExecutableProcedureReference)
-        If ent Is Nothing OrElse ent.ProcedureReference.ProcedureReference Is Nothing Then Throw Tr.NotSup(es)
-        Dim args As New List(Of Arg)
-        For Each p In ent.Parameters
-            Dim t As TT = Nothing
-            Dim v = Eval(p.ParameterValue, t)
-            args.Add(New Arg With {.Name = p.Variable?.Name, .V = v, .T = t, .IsOut = p.IsOutput, .OutVar = If(p.IsOutput, TryCast(p.ParameterValue, VariableReference)?.Name, Nothing)})
-        Next
-        Dim f = RunProc(ent.ProcedureReference.ProcedureReference.Name.BaseIdentifier.Value, args)
-        For Each a In args.Where(Function(x) x.OutVar IsNot Nothing AndAlso x.Param IsNot Nothing)
-            SetVar(a.OutVar, AssignmentKind.Equals, f.Vars(a.Param).V, f.Vars(a.Param).T)
-        Next
-        If es.ExecuteSpecification.Variable IsNot Nothing Then SetVar(es.ExecuteSpecification.Variable.Name, AssignmentKind.Equals, f.RetVal, TT.Int)
     End Sub
 End Class

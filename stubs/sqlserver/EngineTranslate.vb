@@ -18,7 +18,7 @@ End Class
 Friend Class Plan
     Public Sql As String, Binds As List(Of String), Cols As New List(Of SCol)
     Public Assign As New List(Of String), Kinds As New List(Of AssignmentKind)
-    Public X As TX, Table As CTable, Kind As String, PreSql As String
+    Public X As TX, Table As CTable, Kind As String
 End Class
 
 Friend Class Tr
@@ -85,14 +85,6 @@ Friend Class Tr
             Case TypeOf e Is IntegerLiteral
                 Dim v = Long.Parse(DirectCast(e, Literal).Value)
                 Return K(v, If(v > Integer.MaxValue, TT.BigInt, TT.Int))
-            Case TypeOf e Is NumericLiteral
-                Dim s = DirectCast(e, Literal).Value, dot = s.IndexOf("."c)
-                Dim sc2 = If(dot < 0, 0, s.Length - dot - 1)
-                Return K(Double.Parse(s, Globalization.CultureInfo.InvariantCulture), New TT("decimal", 0, CByte(Math.Min(38, Math.Max(s.Replace(".", "").TrimStart("0"c).Length, sc2 + 1))), CByte(sc2)))
-            Case TypeOf e Is RealLiteral
-                Return K(Double.Parse(DirectCast(e, Literal).Value, Globalization.CultureInfo.InvariantCulture), TT.Float)
-            Case TypeOf e Is MoneyLiteral
-                Return K(Double.Parse(DirectCast(e, Literal).Value.TrimStart("$"c), Globalization.CultureInfo.InvariantCulture), New TT("money"))
             Case TypeOf e Is StringLiteral
                 Dim sl = DirectCast(e, StringLiteral)
                 Return K(sl.Value, TT.Str(Math.Max(1, sl.Value.Length), sl.IsNational))
@@ -111,12 +103,9 @@ Friend Class Tr
                 Return New TX With {.Sql = "(" & x1.Sql & ")", .T = x1.T, .IsConst = x1.IsConst, .CVal = x1.CVal, .Name = x1.Name}
             Case TypeOf e Is UnaryExpression
                 Dim u = DirectCast(e, UnaryExpression), x1 = X(u.Expression, sc)
-                If u.UnaryExpressionType = UnaryExpressionType.Positive Then Return x1
-                If x1.T.IsStr() Then Throw New SqlErr(8117, "Operand data type " & x1.T.N & " is invalid for minus operator.")
-                If u.UnaryExpressionType = UnaryExpressionType.Negative AndAlso x1.IsConst AndAlso x1.CVal IsNot Nothing Then
-                    Return K(If(TypeOf x1.CVal Is Double, CObj(-CDbl(x1.CVal)), CObj(-CLng(x1.CVal))), x1.T)
-                End If
-                Return Mk("(" & If(u.UnaryExpressionType = UnaryExpressionType.Negative, "-", "~") & x1.Sql & ")", x1.T)
+                If u.UnaryExpressionType <> UnaryExpressionType.Negative OrElse x1.T.IsStr() Then Throw NotSup(e)
+                If x1.IsConst AndAlso x1.CVal IsNot Nothing Then Return K(-CLng(x1.CVal), x1.T)
+                Return Mk("(-" & x1.Sql & ")", x1.T)
             Case TypeOf e Is BinaryExpression
                 Dim b = DirectCast(e, BinaryExpression)
                 Return Arith(X(b.FirstExpression, sc), X(b.SecondExpression, sc), b.BinaryExpressionType)
@@ -147,23 +136,10 @@ Friend Class Tr
                 Dim inp = X(c.InputExpression, sc)
                 Return CaseX(c.WhenClauses.Select(Function(w) Cmp(inp, X(DirectCast(w, SimpleWhenClause).WhenExpression, sc), "=")).ToList(),
                              c.WhenClauses.Select(Function(w) X(w.ThenExpression, sc)).ToList(), c.ElseExpression, sc)
-            Case TypeOf e Is CoalesceExpression
-                Dim xs = DirectCast(e, CoalesceExpression).Expressions.Select(Function(a) X(a, sc)).ToList()
-                Dim t = Merge(xs.Select(Function(a) a.T))
-                Return Mk("coalesce(" & String.Join(",", xs.Select(Function(a) ConvTo(a, t).Sql)) & ")", t)
-            Case TypeOf e Is NullIfExpression
-                Dim n = DirectCast(e, NullIfExpression), a = X(n.FirstExpression, sc)
-                Return Mk("(CASE WHEN " & Cmp(a, X(n.SecondExpression, sc), "=") & " THEN NULL ELSE " & a.Sql & " END)", a.T)
-            Case TypeOf e Is IIfCall
-                Dim c = DirectCast(e, IIfCall)
-                Return CaseX({Pred(c.Predicate, sc)}.ToList(), {X(c.ThenExpression, sc)}.ToList(), c.ElseExpression, sc)
             Case TypeOf e Is ScalarSubquery
                 Dim sq = Query(DirectCast(e, ScalarSubquery).QueryExpression, sc)
                 If sq.Cols.Count <> 1 Then Throw New SqlErr(116, "Only one expression can be specified in the select list when the subquery is not introduced with EXISTS.")
                 Return Mk("(" & sq.Sql & ")", sq.Cols(0).T)
-            Case TypeOf e Is ParameterlessCall
-                If DirectCast(e, ParameterlessCall).ParameterlessCallType = ParameterlessCallType.CurrentTimestamp Then Return Mk(Bind("@@NOW"), TT.DateTimeT)
-                Return K("dbo", TT.Str(128))
         End Select
         Throw NotSup(e)
     End Function
@@ -203,24 +179,9 @@ Friend Class Tr
         Dim t = TT.Higher(a.T, b.T)
         If t.N = "null" Then t = TT.Int
         If t.N = "decimal" Then t = New TT("decimal", 0, 38, t.S)
-        If t.IsStr() Then Throw New SqlErr(8117, "Operand data type " & t.N & " is invalid for this operator.")
-        If t.IsDate() Then
-            If a.T.IsDate() AndAlso b.T.IsDate() OrElse (op <> BinaryExpressionType.Add AndAlso op <> BinaryExpressionType.Subtract) Then Throw New SqlErr(8117, "Operand data type datetime is invalid for this operator.")
-            Dim d = If(a.T.IsDate(), a, b), n = If(a.T.IsDate(), b, a)
-            Return Mk("TF('DATEADD','day'," & If(op = BinaryExpressionType.Subtract, "-", "") & ConvTo(n, TT.Int).Sql & "," & d.Sql & ")", TT.DateTimeT)
-        End If
-        Dim x = ConvTo(a, t).Sql, y = ConvTo(b, t).Sql
-        Select Case op
-            Case BinaryExpressionType.Add : Return Mk("(" & x & " + " & y & ")", t)
-            Case BinaryExpressionType.Subtract : Return Mk("(" & x & " - " & y & ")", t)
-            Case BinaryExpressionType.Multiply : Return Mk("(" & x & " * " & y & ")", t)
-            Case BinaryExpressionType.Divide : Return Mk("(" & If(t.IsInt(), x, "CAST(" & x & " AS REAL)") & " / TF('NZ'," & y & "))", t)
-            Case BinaryExpressionType.Modulo : Return Mk("(" & x & " % TF('NZ'," & y & "))", t)
-            Case BinaryExpressionType.BitwiseAnd : Return Mk("(" & x & " & " & y & ")", t)
-            Case BinaryExpressionType.BitwiseOr : Return Mk("(" & x & " | " & y & ")", t)
-            Case BinaryExpressionType.BitwiseXor : Return Mk("((" & x & " | " & y & ") - (" & x & " & " & y & "))", t)
-        End Select
-        Throw New SqlErr(40000, "Operator " & op.ToString() & " is not supported.")
+        If t.IsStr() OrElse t.IsDate() Then Throw New SqlErr(8117, "Operand data type " & t.N & " is invalid for this operator.")
+        If op <> BinaryExpressionType.Add AndAlso op <> BinaryExpressionType.Subtract Then Throw New SqlErr(40000, "Operator " & op.ToString() & " is not supported.")
+        Return Mk("(" & ConvTo(a, t).Sql & If(op = BinaryExpressionType.Add, " + ", " - ") & ConvTo(b, t).Sql & ")", t)
     End Function
 
     Private Function CaseX(conds As List(Of String), res As List(Of TX), els As ScalarExpression, sc As Scope) As TX
@@ -239,8 +200,7 @@ Friend Class Tr
     Private Shared Function AggType(n As String, t As TT) As TT
         Select Case n
             Case "COUNT" : Return TT.Int
-            Case "COUNT_BIG" : Return TT.BigInt
-            Case "SUM", "AVG"
+            Case "SUM"
                 If t.IsStr() OrElse t.IsDate() Then Throw New SqlErr(8117, "Operand data type " & t.N & " is invalid for " & n.ToLowerInvariant() & " operator.")
                 If t.IsInt() Then Return If(t.N = "bigint", TT.BigInt, TT.Int)
                 If t.N = "decimal" Then Return New TT("decimal", 0, 38, t.S)
@@ -248,92 +208,31 @@ Friend Class Tr
         End Select
         Return t
     End Function
-    Private Function Agg(n As String, x As TX, dist As String, over As String) As TX
+    Private Function Agg(n As String, x As TX, dist As String) As TX
         Dim t = AggType(n, x.T)
-        Select Case n
-            Case "COUNT", "COUNT_BIG" : Return Mk("count(" & dist & Coll(x) & ")" & over, t)
-            Case "AVG" : Return Mk(If(x.T.IsInt(), "CAST(avg(" & dist & x.Sql & ")" & over & " AS INTEGER)", "avg(" & dist & x.Sql & ")" & over), t)
-            Case "SUM" : Return Mk("sum(" & dist & x.Sql & ")" & over, t)
-        End Select
-        Return Mk(n.ToLowerInvariant() & "(" & Coll(x) & ")" & over, t)
+        If n = "COUNT" Then Return Mk("count(" & dist & Coll(x) & ")", t)
+        If n = "SUM" Then Return Mk("sum(" & dist & x.Sql & ")", t)
+        Return Mk(n.ToLowerInvariant() & "(" & Coll(x) & ")", t)
     End Function
-    Private Function OverSql(o As OverClause, sc As Scope) As String
-        If o Is Nothing Then Return ""
-        Dim s = ""
-        If o.Partitions.Count > 0 Then s = "PARTITION BY " & String.Join(", ", o.Partitions.Select(Function(p) Coll(X(p, sc))))
-        If o.OrderByClause IsNot Nothing Then s &= " ORDER BY " & String.Join(", ", o.OrderByClause.OrderByElements.Select(Function(b) Coll(X(b.Expression, sc)) & If(b.SortOrder = SortOrder.Descending, " DESC", "")))
-        Return " OVER (" & s & ")"
-    End Function
-    Private Shared Function PartName(e As ScalarExpression) As String
-        If TypeOf e Is ColumnReferenceExpression Then Return DirectCast(e, ColumnReferenceExpression).MultiPartIdentifier.Identifiers.Last().Value.ToLowerInvariant()
-        If TypeOf e Is Literal Then Return DirectCast(e, Literal).Value.ToLowerInvariant()
-        Throw NotSup(e)
-    End Function
-    Private Function DateArg(x As TX) As TX
-        Return If(x.T.IsDate(), x, ConvTo(x, TT.DateTimeT))
-    End Function
-
     Private Function Fn(f As FunctionCall, sc As Scope) As TX
-        If f.CallTarget IsNot Nothing Then Throw NotSup(f)
+        If f.CallTarget IsNot Nothing OrElse f.OverClause IsNot Nothing Then Throw NotSup(f)
         Dim n = f.FunctionName.Value.ToUpperInvariant(), ps = f.Parameters
         Dim A = Function(i As Integer) X(ps(i), sc)
-        Dim over = OverSql(f.OverClause, sc)
-        Dim dist = If(f.UniqueRowFilter = UniqueRowFilter.Distinct, "DISTINCT ", "")
         Select Case n
-            Case "COUNT", "COUNT_BIG", "SUM", "AVG", "MIN", "MAX"
-                If n.StartsWith("COUNT") AndAlso TypeOf ps(0) Is ColumnReferenceExpression AndAlso DirectCast(ps(0), ColumnReferenceExpression).ColumnType = ColumnType.Wildcard Then
-                    Return Mk("count(*)" & over, AggType(n, TT.Int))
+            Case "COUNT", "SUM", "MIN", "MAX"
+                If n = "COUNT" AndAlso TypeOf ps(0) Is ColumnReferenceExpression AndAlso DirectCast(ps(0), ColumnReferenceExpression).ColumnType = ColumnType.Wildcard Then
+                    Return Mk("count(*)", TT.Int)
                 End If
-                Return Agg(n, A(0), dist, over)
-            Case "ROW_NUMBER", "RANK", "DENSE_RANK" : Return Mk(n.ToLowerInvariant() & "()" & over, TT.BigInt)
+                Return Agg(n, A(0), If(f.UniqueRowFilter = UniqueRowFilter.Distinct, "DISTINCT ", ""))
             Case "ISNULL"
                 Dim a0 = A(0), b = A(1), t = If(a0.T.N = "null", b.T, a0.T)
                 Return Mk("ifnull(" & a0.Sql & "," & ConvTo(b, t).Sql & ")", t)
             Case "LEN" : Return Mk("length(rtrim(" & StrArg(A(0)).Sql & ",' '))", TT.Int)
-            Case "DATALENGTH"
-                Dim x1 = StrArg(A(0))
-                Return Mk("(length(" & x1.Sql & ")" & If(x1.T.N.StartsWith("n"), "*2", "") & ")", TT.Int)
-            Case "UPPER", "LOWER"
-                Dim x1 = StrArg(A(0))
-                Return Mk(n.ToLowerInvariant() & "(" & x1.Sql & ")", x1.T)
-            Case "LTRIM", "RTRIM", "TRIM"
-                Dim x1 = StrArg(A(0))
-                Return Mk(n.ToLowerInvariant() & "(" & x1.Sql & ",' ')", TT.Str(x1.T.L, x1.T.N.StartsWith("n")))
             Case "SUBSTRING"
                 Dim x1 = StrArg(A(0))
                 Return Mk("TF('SUBSTRING'," & x1.Sql & "," & ConvTo(A(1), TT.Int).Sql & "," & ConvTo(A(2), TT.Int).Sql & ")", TT.Str(x1.T.L, x1.T.N.StartsWith("n")))
-            Case "REPLACE"
-                Dim x1 = StrArg(A(0))
-                Return Mk("TF('REPLACE'," & x1.Sql & "," & StrArg(A(1)).Sql & "," & StrArg(A(2)).Sql & ")", TT.Str(If(x1.T.L < 0, -1, 4000)))
-            Case "CHARINDEX"
-                Return Mk("TF('CHARINDEX'," & StrArg(A(0)).Sql & "," & StrArg(A(1)).Sql & If(ps.Count > 2, "," & ConvTo(A(2), TT.Int).Sql, "") & ")", TT.Int)
-            Case "REPLICATE" : Return Mk("TF('REPLICATE'," & StrArg(A(0)).Sql & "," & ConvTo(A(1), TT.Int).Sql & ")", TT.Str(4000))
-            Case "SPACE" : Return Mk("TF('REPLICATE',' '," & ConvTo(A(0), TT.Int).Sql & ")", TT.Str(8000, False))
-            Case "CONCAT"
-                Dim xs = ps.Select(Function(p) StrArg(X(p, sc))).ToList()
-                Return Mk("(" & String.Join(" || ", xs.Select(Function(x1) "ifnull(" & x1.Sql & ",'')")) & ")", TT.Str(Math.Min(4000, xs.Sum(Function(x1) If(x1.T.L < 0, 4000, x1.T.L)))))
-            Case "ABS"
-                Dim x1 = A(0)
-                Return Mk("abs(" & x1.Sql & ")", x1.T)
-            Case "ROUND"
-                Dim x1 = A(0)
-                Return Mk("round(" & x1.Sql & "," & ConvTo(A(1), TT.Int).Sql & ")", x1.T)
-            Case "CEILING", "FLOOR"
-                Dim x1 = A(0)
-                Return Mk("TF('" & n & "'," & x1.Sql & ")", x1.T)
-            Case "GETDATE", "SYSDATETIME", "GETUTCDATE", "CURRENT_TIMESTAMP" : Return Mk(Bind("@@NOW"), TT.DateTimeT)
-            Case "DATEADD"
-                Dim d = DateArg(A(2))
-                Return Mk("TF('DATEADD','" & PartName(ps(0)) & "'," & ConvTo(A(1), TT.Int).Sql & "," & d.Sql & ")", d.T)
-            Case "DATEDIFF" : Return Mk("TF('DATEDIFF','" & PartName(ps(0)) & "'," & DateArg(A(1)).Sql & "," & DateArg(A(2)).Sql & ")", TT.Int)
-            Case "DATEPART" : Return Mk("TF('DATEPART','" & PartName(ps(0)) & "'," & DateArg(A(1)).Sql & ")", TT.Int)
-            Case "YEAR", "MONTH", "DAY" : Return Mk("TF('DATEPART','" & n.ToLowerInvariant() & "'," & DateArg(A(0)).Sql & ")", TT.Int)
+            Case "GETDATE" : Return Mk(Bind("@@NOW"), TT.DateTimeT)
             Case "SCOPE_IDENTITY" : Return Mk(Bind("@@SCOPE_IDENTITY"), New TT("decimal", 0, 38, 0))
-            Case "OBJECT_ID"
-                Dim x1 = A(0)
-                If Not x1.IsConst Then Throw NotSup(f)
-                Return K(En.ObjectId(CStr(x1.CVal)), TT.Int)
-            Case "DB_NAME" : Return K(En.CatalogName, TT.Str(128))
         End Select
         Throw New SqlErr(195, "'" & f.FunctionName.Value & "' is not a recognized built-in function name.")
     End Function
@@ -363,8 +262,6 @@ Friend Class Tr
             Case TypeOf b Is BooleanBinaryExpression
                 Dim c = DirectCast(b, BooleanBinaryExpression)
                 Return "(" & Pred(c.FirstExpression, sc) & If(c.BinaryExpressionType = BooleanBinaryExpressionType.And, " AND ", " OR ") & Pred(c.SecondExpression, sc) & ")"
-            Case TypeOf b Is BooleanNotExpression
-                Return "(NOT " & Pred(DirectCast(b, BooleanNotExpression).Expression, sc) & ")"
             Case TypeOf b Is BooleanParenthesisExpression
                 Return "(" & Pred(DirectCast(b, BooleanParenthesisExpression).Expression, sc) & ")"
             Case TypeOf b Is BooleanIsNullExpression
@@ -372,49 +269,23 @@ Friend Class Tr
                 Return "(" & X(c.Expression, sc).Sql & If(c.IsNot, " IS NOT NULL)", " IS NULL)")
             Case TypeOf b Is InPredicate
                 Dim c = DirectCast(b, InPredicate), x1 = X(c.Expression, sc), nt = If(c.NotDefined, " NOT IN ", " IN ")
-                If c.Subquery IsNot Nothing Then
-                    Dim sq = Query(c.Subquery.QueryExpression, sc), qt = sq.Cols(0).T
-                    If x1.T.IsStr() AndAlso qt.IsStr() Then Return "(" & x1.Sql & " COLLATE TSQL" & nt & "(" & sq.Sql & "))"
-                    Dim t = TT.Higher(x1.T, qt)
-                    Dim inner = If(NeedConv(qt, t, False), "SELECT " & ConvTo(Mk("""__q""." & Q(sq.Cols(0).SqlName), qt), t).Sql & " FROM (" & sq.Sql & ") AS ""__q""", sq.Sql)
-                    Return "(" & ConvTo(x1, t).Sql & nt & "(" & inner & "))"
-                End If
-                Dim vs = c.Values.Select(Function(v) X(v, sc)).ToList()
-                If x1.T.IsStr() AndAlso vs.All(Function(v) v.T.IsStr() OrElse v.T.N = "null") Then Return "(" & x1.Sql & " COLLATE TSQL" & nt & "(" & String.Join(",", vs.Select(Function(v) v.Sql)) & "))"
-                Dim tt1 = x1.T
-                For Each v In vs
-                    tt1 = TT.Higher(tt1, v.T)
-                Next
-                Return "(" & ConvTo(x1, tt1).Sql & nt & "(" & String.Join(",", vs.Select(Function(v) ConvTo(v, tt1).Sql)) & "))"
+                If c.Subquery Is Nothing Then Throw NotSup(b)
+                Dim sq = Query(c.Subquery.QueryExpression, sc), qt = sq.Cols(0).T
+                If x1.T.IsStr() AndAlso qt.IsStr() Then Return "(" & x1.Sql & " COLLATE TSQL" & nt & "(" & sq.Sql & "))"
+                Dim t = TT.Higher(x1.T, qt)
+                Dim inner = If(NeedConv(qt, t, False), "SELECT " & ConvTo(Mk("""__q""." & Q(sq.Cols(0).SqlName), qt), t).Sql & " FROM (" & sq.Sql & ") AS ""__q""", sq.Sql)
+                Return "(" & ConvTo(x1, t).Sql & nt & "(" & inner & "))"
             Case TypeOf b Is LikePredicate
                 Dim c = DirectCast(b, LikePredicate)
                 Return "(TF('LIKE'," & StrArg(X(c.FirstExpression, sc)).Sql & "," & StrArg(X(c.SecondExpression, sc)).Sql & "," & If(c.EscapeExpression Is Nothing, "NULL", X(c.EscapeExpression, sc).Sql) & ") = " & If(c.NotDefined, "0)", "1)")
-            Case TypeOf b Is BooleanTernaryExpression
-                Dim c = DirectCast(b, BooleanTernaryExpression), x1 = X(c.FirstExpression, sc)
-                Dim s = "(" & Cmp(x1, X(c.SecondExpression, sc), ">=") & " AND " & Cmp(x1, X(c.ThirdExpression, sc), "<=") & ")"
-                Return If(c.TernaryExpressionType = BooleanTernaryExpressionType.NotBetween, "(NOT " & s & ")", s)
-            Case TypeOf b Is ExistsPredicate
-                Return "EXISTS (" & Query(DirectCast(b, ExistsPredicate).Subquery.QueryExpression, sc).Sql & ")"
         End Select
         Throw NotSup(b)
     End Function
 
     ' ---------- queries ----------
     Public Function Query(qe As QueryExpression, outer As Scope, Optional names As IList(Of String) = Nothing) As Plan
-        If TypeOf qe Is QueryParenthesisExpression Then Return Query(DirectCast(qe, QueryParenthesisExpression).QueryExpression, outer, names)
-        If TypeOf qe Is BinaryQueryExpression Then
-            Dim bq = DirectCast(qe, BinaryQueryExpression)
-            Dim l = Query(bq.FirstQueryExpression, outer, names), r = Query(bq.SecondQueryExpression, outer)
-            If l.Cols.Count <> r.Cols.Count Then Throw New SqlErr(205, "All queries combined using a UNION, INTERSECT or EXCEPT operator must have an equal number of expressions in their target lists.")
-            For i = 0 To l.Cols.Count - 1
-                l.Cols(i).T = Merge({l.Cols(i).T, r.Cols(i).T})
-            Next
-            Dim op = If(bq.BinaryQueryExpressionType = BinaryQueryExpressionType.Union, " UNION " & If(bq.All, "ALL ", ""), If(bq.BinaryQueryExpressionType = BinaryQueryExpressionType.Except, " EXCEPT ", " INTERSECT "))
-            l.Sql = "SELECT * FROM (" & l.Sql & ")" & op & "SELECT * FROM (" & r.Sql & ")" & OrderBy(qe.OrderByClause, l.Cols, Nothing)
-            Return l
-        End If
         Dim qs = TryCast(qe, QuerySpecification)
-        If qs Is Nothing Then Throw NotSup(qe)
+        If qs Is Nothing OrElse qs.HavingClause IsNot Nothing OrElse qs.TopRowFilter IsNot Nothing Then Throw NotSup(qe)
         Dim sc As New Scope With {.Parent = outer}
         Dim from = ""
         If qs.FromClause IsNot Nothing Then from = " FROM " & String.Join(", ", qs.FromClause.TableReferences.Select(Function(t) TRef(t, sc)))
@@ -464,12 +335,7 @@ Friend Class Tr
                                                                                                             Return Coll(X(DirectCast(g, ExpressionGroupingSpecification).Expression, sc))
                                                                                                         End Function)))
         End If
-        If qs.HavingClause IsNot Nothing Then sql.Append(" HAVING " & Pred(qs.HavingClause.SearchCondition, sc))
         sql.Append(OrderBy(qe.OrderByClause, p.Cols, sc))
-        If qs.TopRowFilter IsNot Nothing Then
-            If qs.TopRowFilter.Percent OrElse qs.TopRowFilter.WithTies Then Throw NotSup(qs.TopRowFilter)
-            sql.Append(" LIMIT " & ConvTo(X(qs.TopRowFilter.Expression, sc), TT.BigInt).Sql)
-        End If
         p.Sql = sql.ToString()
         Return p
     End Function
@@ -479,17 +345,12 @@ Friend Class Tr
         Dim parts As New List(Of String)
         For Each o In ob.OrderByElements
             Dim term As String = Nothing, e = o.Expression
-            If TypeOf e Is IntegerLiteral Then
-                term = DirectCast(e, IntegerLiteral).Value
-            ElseIf TypeOf e Is ColumnReferenceExpression AndAlso DirectCast(e, ColumnReferenceExpression).MultiPartIdentifier?.Count = 1 Then
+            If TypeOf e Is ColumnReferenceExpression AndAlso DirectCast(e, ColumnReferenceExpression).MultiPartIdentifier?.Count = 1 Then
                 Dim nm1 = DirectCast(e, ColumnReferenceExpression).MultiPartIdentifier.Identifiers(0).Value
                 Dim i = cols.FindIndex(Function(c) Eq(c.Name, nm1))
                 If i >= 0 Then term = (i + 1).ToString()
             End If
-            If term Is Nothing Then
-                If sc Is Nothing Then Throw New SqlErr(104, "ORDER BY items must appear in the select list if the statement contains a UNION, INTERSECT or EXCEPT operator.")
-                term = Coll(X(e, sc))
-            End If
+            If term Is Nothing Then term = Coll(X(e, sc))
             parts.Add(term & If(o.SortOrder = SortOrder.Descending, " DESC", ""))
         Next
         Return " ORDER BY " & String.Join(", ", parts)
@@ -510,20 +371,12 @@ Friend Class Tr
                     src.Table = En.Cat.Table(name)
                     tsql = If(src.Table Is Nothing, Nothing, Q(src.Table.Name))
                 End If
-                If src.Table IsNot Nothing Then
-                    For Each c In src.Table.Cols
-                        src.Cols.Add(New SCol With {.Name = c.Name, .T = c.T, .SqlName = c.Name})
-                    Next
-                    sc.Srcs.Add(src)
-                    Return tsql & " AS " & Q(src.SqlAlias)
-                End If
-                Dim v = En.Cat.Obj(name, "V")
-                If v Is Nothing Then Throw New SqlErr(208, "Invalid object name '" & name & "'.")
-                Dim vs = DirectCast(Eng.ParseDef(v.Def), ViewStatementBody)
-                Dim sq = Query(vs.SelectStatement.QueryExpression, Nothing, vs.Columns.Select(Function(i) Nm(i.Value)).ToList())
-                src.Cols = sq.Cols
+                If src.Table Is Nothing Then Throw New SqlErr(208, "Invalid object name '" & name & "'.")
+                For Each c In src.Table.Cols
+                    src.Cols.Add(New SCol With {.Name = c.Name, .T = c.T, .SqlName = c.Name})
+                Next
                 sc.Srcs.Add(src)
-                Return "(" & sq.Sql & ") AS " & Q(src.SqlAlias)
+                Return tsql & " AS " & Q(src.SqlAlias)
             Case TypeOf t Is QueryDerivedTable
                 Dim dt = DirectCast(t, QueryDerivedTable)
                 Dim sq = Query(dt.QueryExpression, sc.Parent, dt.Columns.Select(Function(i) Nm(i.Value)).ToList())
@@ -535,12 +388,6 @@ Friend Class Tr
                 Dim l = TRef(j.FirstTableReference, sc), r = TRef(j.SecondTableReference, sc)
                 Dim jt = {" JOIN ", " LEFT JOIN ", " RIGHT JOIN ", " FULL JOIN "}(CInt(j.QualifiedJoinType))
                 Return l & jt & r & " ON " & Pred(j.SearchCondition, sc)
-            Case TypeOf t Is UnqualifiedJoin
-                Dim j = DirectCast(t, UnqualifiedJoin)
-                If j.UnqualifiedJoinType <> UnqualifiedJoinType.CrossJoin Then Throw NotSup(t)
-                Return TRef(j.FirstTableReference, sc) & " CROSS JOIN " & TRef(j.SecondTableReference, sc)
-            Case TypeOf t Is JoinParenthesisTableReference
-                Return "(" & TRef(DirectCast(t, JoinParenthesisTableReference).Join, sc) & ")"
             Case TypeOf t Is PivotedTableReference
                 Return Pivot(DirectCast(t, PivotedTableReference), sc)
         End Select
@@ -565,7 +412,7 @@ Friend Class Tr
         For Each ic In pv.InColumns
             Dim v = Nm(ic.Value)
             Dim lit = ConvTo(K(v, TT.Str(Math.Max(1, v.Length))), If(pc.T.IsStr(), TT.Str(Math.Max(1, v.Length)), pc.T))
-            Dim a = Agg(aggN, Mk("(CASE WHEN " & Cmp(pc, lit, "=") & " THEN " & vc.Sql & " END)", vc.T), "", "")
+            Dim a = Agg(aggN, Mk("(CASE WHEN " & Cmp(pc, lit, "=") & " THEN " & vc.Sql & " END)", vc.T), "")
             items.Add(a.Sql & " AS " & Q(v))
             src.Cols.Add(New SCol With {.Name = v, .T = a.T, .SqlName = v})
         Next
@@ -587,10 +434,7 @@ Friend Class Tr
         Dim nt = TryCast(t, NamedTableReference)
         If nt Is Nothing Then Throw NotSup(t)
         Dim tb = En.Cat.Table(Nm(nt.SchemaObject.BaseIdentifier.Value))
-        If tb Is Nothing Then
-            If En.Cat.Obj(Nm(nt.SchemaObject.BaseIdentifier.Value), "V") IsNot Nothing Then Throw NotSup(t)
-            Throw New SqlErr(208, "Invalid object name '" & Nm(nt.SchemaObject.BaseIdentifier.Value) & "'.")
-        End If
+        If tb Is Nothing Then Throw New SqlErr(208, "Invalid object name '" & Nm(nt.SchemaObject.BaseIdentifier.Value) & "'.")
         Return tb
     End Function
 
@@ -608,95 +452,50 @@ Friend Class Tr
         Else
             cols = tb.Cols.Where(Function(c) Not c.Ident).ToList()
         End If
-        If cols.Any(Function(c) c.Ident) AndAlso Not Eq(If(En.IdentInsert, ""), tb.Name) Then
+        If cols.Any(Function(c) c.Ident) Then
             Throw New SqlErr(544, "Cannot insert explicit value for identity column in table '" & tb.Name & "' when IDENTITY_INSERT is set to OFF.")
         End If
         Dim head = "INSERT INTO " & Q(tb.Name) & " (" & String.Join(", ", cols.Select(Function(c) Q(c.Name))) & ") "
-        If TypeOf sp.InsertSource Is ValuesInsertSource Then
-            Dim vs = DirectCast(sp.InsertSource, ValuesInsertSource)
-            If vs.IsDefaultValues Then p.Sql = "INSERT INTO " & Q(tb.Name) & " DEFAULT VALUES" : Return p
-            Dim rows As New List(Of String)
-            For Each rv In vs.RowValues
-                If rv.ColumnValues.Count <> cols.Count Then Throw New SqlErr(If(rv.ColumnValues.Count > cols.Count, 110, 109), "There are " & If(rv.ColumnValues.Count > cols.Count, "fewer", "more") & " columns in the INSERT statement than values specified in the VALUES clause. The number of values in the VALUES clause must match the number of columns specified in the INSERT statement.")
-                rows.Add("(" & String.Join(", ", rv.ColumnValues.Select(Function(v, i)
-                                                                              If TypeOf v Is DefaultLiteral Then Return If(cols(i).Dflt, "NULL")
-                                                                              Return ConvTo(X(v, New Scope), cols(i).T, -1, True).Sql
-                                                                          End Function)) & ")")
-            Next
-            p.Sql = head & "VALUES " & String.Join(", ", rows)
-        ElseIf TypeOf sp.InsertSource Is SelectInsertSource Then
-            Dim sq = Query(DirectCast(sp.InsertSource, SelectInsertSource).Select, Nothing)
-            If sq.Cols.Count <> cols.Count Then Throw New SqlErr(120, "The select list for the INSERT statement contains " & If(sq.Cols.Count > cols.Count, "more", "fewer") & " items than the insert list. The number of SELECT values must match the number of INSERT columns.")
-            p.Sql = head & "SELECT " & String.Join(", ", sq.Cols.Select(Function(c, i) ConvTo(Mk("""__s""." & Q(c.SqlName), c.T), cols(i).T, -1, True).Sql)) & " FROM (" & sq.Sql & ") AS ""__s"" WHERE 1"
-        Else
-            Throw NotSup(sp.InsertSource)
-        End If
+        Dim vs = TryCast(sp.InsertSource, ValuesInsertSource)
+        If vs Is Nothing OrElse vs.IsDefaultValues Then Throw NotSup(sp.InsertSource)
+        Dim rows As New List(Of String)
+        For Each rv In vs.RowValues
+            If rv.ColumnValues.Count <> cols.Count Then Throw New SqlErr(If(rv.ColumnValues.Count > cols.Count, 110, 109), "There are " & If(rv.ColumnValues.Count > cols.Count, "fewer", "more") & " columns in the INSERT statement than values specified in the VALUES clause. The number of values in the VALUES clause must match the number of columns specified in the INSERT statement.")
+            rows.Add("(" & String.Join(", ", rv.ColumnValues.Select(Function(v, i) ConvTo(X(v, New Scope), cols(i).T, -1, True).Sql)) & ")")
+        Next
+        p.Sql = head & "VALUES " & String.Join(", ", rows)
         Return p
     End Function
 
-    ' UPDATE/DELETE: the rows to change are chosen by rowid when there is a FROM clause
-    Private Function Targeted(sp As UpdateDeleteSpecificationBase, p As Plan, ByRef sc As Scope, ByRef tgt As Src, ByRef where As String) As String
-        Dim nt = TryCast(sp.Target, NamedTableReference)
-        If nt Is Nothing Then Throw NotSup(sp.Target)
-        Dim name = Nm(nt.SchemaObject.BaseIdentifier.Value)
-        Dim s0 As New Scope
-        sc = s0
-        Dim from As String
-        If sp.FromClause Is Nothing Then
-            from = TRef(sp.Target, s0)
-        Else
-            from = String.Join(", ", sp.FromClause.TableReferences.Select(Function(t) TRef(t, s0)))
-        End If
-        tgt = sc.Srcs.FirstOrDefault(Function(s) s.Table IsNot Nothing AndAlso Eq(s.Alias, name))
-        If tgt Is Nothing Then tgt = sc.Srcs.FirstOrDefault(Function(s) s.Table IsNot Nothing AndAlso Eq(s.Table.Name, name))
-        If tgt Is Nothing Then from = TRef(sp.Target, sc) & ", " & from : tgt = sc.Srcs.Last()
-        If tgt.Table IsNot En.Cat.Table(tgt.Table.Name) Then Throw NotSup(sp.Target)
-        p.Table = tgt.Table
+    ' UPDATE/DELETE of one table (no FROM clause)
+    Private Function Targeted(sp As UpdateDeleteSpecificationBase, p As Plan, ByRef sc As Scope, ByRef where As String) As String
+        If sp.FromClause IsNot Nothing OrElse Not TypeOf sp.Target Is NamedTableReference OrElse sp.WhereClause?.Cursor IsNot Nothing Then Throw NotSup(sp)
+        sc = New Scope
+        Dim from = TRef(sp.Target, sc)
+        p.Table = sc.Srcs(0).Table
+        If p.Table IsNot En.Cat.Table(p.Table.Name) Then Throw NotSup(sp.Target)
         where = If(sp.WhereClause Is Nothing, "", " WHERE " & Pred(sp.WhereClause.SearchCondition, sc))
-        If sp.WhereClause IsNot Nothing AndAlso sp.WhereClause.Cursor IsNot Nothing Then Throw NotSup(sp.WhereClause)
-        p.PreSql = "SELECT * FROM " & Q(tgt.Table.Name) & " WHERE rowid IN (SELECT " & Q(tgt.SqlAlias) & ".rowid FROM " & from & where & ")"
         Return from
     End Function
 
     Public Function UpdatePlan(u As UpdateStatement) As Plan
-        Dim sp = u.UpdateSpecification, p As New Plan With {.Kind = "UPDATE"}
-        Dim sc As Scope = Nothing, tgt As Src = Nothing, where As String = Nothing
-        Dim fr = Targeted(sp, p, sc, tgt, where), fw = fr & where
-        Dim sets As New List(Of String)
+        Dim sp = u.UpdateSpecification, p As New Plan With {.Kind = "UPDATE"}, sc As Scope = Nothing, where As String = Nothing
+        Dim from = Targeted(sp, p, sc, where), sets As New List(Of String)
         For Each s In sp.SetClauses
             Dim a = TryCast(s, AssignmentSetClause)
-            If a Is Nothing OrElse a.Variable IsNot Nothing OrElse a.Column Is Nothing Then Throw NotSup(s)
+            If a Is Nothing OrElse a.Variable IsNot Nothing OrElse a.Column Is Nothing OrElse a.AssignmentKind <> AssignmentKind.Equals Then Throw NotSup(s)
             Dim cn = Nm(a.Column.MultiPartIdentifier.Identifiers.Last().Value), col = p.Table.Col(cn)
             If col Is Nothing Then Throw New SqlErr(207, "Invalid column name '" & cn & "'.")
             If col.Ident Then Throw New SqlErr(8102, "Cannot update identity column '" & col.Name & "'.")
-            Dim v = If(TypeOf a.NewValue Is DefaultLiteral, Mk(If(col.Dflt, "NULL"), col.T), X(a.NewValue, sc))
-            If a.AssignmentKind <> AssignmentKind.Equals Then
-                Dim ops = {BinaryExpressionType.Add, BinaryExpressionType.Add, BinaryExpressionType.Subtract, BinaryExpressionType.Multiply, BinaryExpressionType.Divide, BinaryExpressionType.Modulo, BinaryExpressionType.BitwiseAnd, BinaryExpressionType.BitwiseOr, BinaryExpressionType.BitwiseXor, BinaryExpressionType.Add}
-                v = Arith(Mk(Q(tgt.SqlAlias) & "." & Q(col.Name), col.T), v, ops(CInt(a.AssignmentKind)))
-            End If
-            sets.Add(Q(col.Name) & " = " & ConvTo(v, col.T, -1, True).Sql)
+            sets.Add(Q(col.Name) & " = " & ConvTo(X(a.NewValue, sc), col.T, -1, True).Sql)
         Next
-        If sp.FromClause Is Nothing Then
-            p.Sql = "UPDATE " & fr & " SET " & String.Join(", ", sets) & where
-        Else
-            p.Sql = "UPDATE " & Q(p.Table.Name) & " AS ""__tgt"" SET " & String.Join(", ", sets.Select(Function(s)
-                                                                                                           Dim i = s.IndexOf(" = ")
-                                                                                                           Return s.Substring(0, i) & " = (SELECT " & s.Substring(i + 3) & " FROM " & fw & If(sp.WhereClause Is Nothing, " WHERE ", " AND ") & Q(tgt.SqlAlias) & ".rowid = ""__tgt"".rowid)"
-                                                                                                       End Function)) &
-                    " WHERE ""__tgt"".rowid IN (SELECT " & Q(tgt.SqlAlias) & ".rowid FROM " & fw & ")"
-        End If
+        p.Sql = "UPDATE " & from & " SET " & String.Join(", ", sets) & where
         Return p
     End Function
 
     Public Function DeletePlan(d As DeleteStatement) As Plan
-        Dim sp = d.DeleteSpecification, p As New Plan With {.Kind = "DELETE"}
-        Dim sc As Scope = Nothing, tgt As Src = Nothing, where As String = Nothing
-        Dim fw = Targeted(sp, p, sc, tgt, where) & where
-        If sp.FromClause Is Nothing Then
-            p.Sql = "DELETE FROM " & fw
-        Else
-            p.Sql = "DELETE FROM " & Q(p.Table.Name) & " WHERE rowid IN (SELECT " & Q(tgt.SqlAlias) & ".rowid FROM " & fw & ")"
-        End If
+        Dim p As New Plan With {.Kind = "DELETE"}, sc As Scope = Nothing, where As String = Nothing
+        p.Sql = "DELETE FROM " & Targeted(d.DeleteSpecification, p, sc, where) & where
         Return p
     End Function
 End Class

@@ -365,9 +365,6 @@ Friend Class TFunc
     Private Shared Function Nul(o As Object) As Boolean
         Return o Is Nothing OrElse TypeOf o Is DBNull
     End Function
-    Private Shared Function D(o As Object) As DateTime
-        Return DateTime.ParseExact(CStr(o), "yyyy-MM-dd HH:mm:ss.fff", Inv)
-    End Function
     Private Shared Function Run(f As String, a() As Object) As Object
         Select Case f
             Case "CONV" ' v, from, to, style, store
@@ -380,9 +377,6 @@ Friend Class TFunc
             If Nul(a(i)) Then Return Nothing
         Next
         Select Case f
-            Case "NZ"
-                If CDbl(a(1)) = 0 Then Throw New SqlErr(8134, "Divide by zero error encountered.")
-                Return a(1)
             Case "LEFT", "RIGHT"
                 Dim s = CStr(a(1)), n = CInt(a(2))
                 If n < 0 Then Throw New SqlErr(536, "Invalid length parameter passed to the " & f.ToLower() & " function.")
@@ -394,55 +388,6 @@ Friend Class TFunc
                 Dim e = Math.Min(st + n, s.Length + 1L)
                 st = Math.Max(st, 1L)
                 Return If(e <= st, "", s.Substring(CInt(st - 1), CInt(e - st)))
-            Case "CHARINDEX"
-                Dim st = If(a.Length > 3, Math.Max(CInt(a(3)) - 1, 0), 0), s = CStr(a(2))
-                If st > s.Length Then Return 0L
-                Return CLng(s.IndexOf(CStr(a(1)), st, StringComparison.OrdinalIgnoreCase) + 1)
-            Case "REPLACE"
-                Return Regex.Replace(CStr(a(1)), Regex.Escape(CStr(a(2))), CStr(a(3)).Replace("$", "$$"), RegexOptions.IgnoreCase)
-            Case "REPLICATE"
-                Return String.Concat(Enumerable.Repeat(CStr(a(1)), Math.Max(0, CInt(a(2)))))
-            Case "CEILING" : Return Math.Ceiling(CDbl(a(1)))
-            Case "FLOOR" : Return Math.Floor(CDbl(a(1)))
-            Case "DATEADD"
-                Dim n = CInt(a(2)), d0 = D(a(3))
-                Select Case CStr(a(1))
-                    Case "year", "yy", "yyyy" : d0 = d0.AddYears(n)
-                    Case "month", "mm", "m" : d0 = d0.AddMonths(n)
-                    Case "day", "dd", "d", "dayofyear", "dy", "y", "weekday", "dw" : d0 = d0.AddDays(n)
-                    Case "week", "wk", "ww" : d0 = d0.AddDays(7 * n)
-                    Case "hour", "hh" : d0 = d0.AddHours(n)
-                    Case "minute", "mi", "n" : d0 = d0.AddMinutes(n)
-                    Case "second", "ss", "s" : d0 = d0.AddSeconds(n)
-                    Case Else : d0 = d0.AddMilliseconds(n)
-                End Select
-                Return NormDate(d0)
-            Case "DATEDIFF"
-                Dim x = D(a(2)), y = D(a(3))
-                Select Case CStr(a(1))
-                    Case "year", "yy", "yyyy" : Return CLng(y.Year - x.Year)
-                    Case "month", "mm", "m" : Return CLng((y.Year - x.Year) * 12 + y.Month - x.Month)
-                    Case "day", "dd", "d", "dayofyear", "dy", "y" : Return CLng((y.Date - x.Date).TotalDays)
-                    Case "week", "wk", "ww" : Return CLng((y.Date.AddDays(-CInt(y.DayOfWeek)) - x.Date.AddDays(-CInt(x.DayOfWeek))).TotalDays / 7)
-                    Case "hour", "hh" : Return CLng((y.Date.AddHours(y.Hour) - x.Date.AddHours(x.Hour)).TotalHours)
-                    Case "minute", "mi", "n" : Return CLng(Math.Round((New DateTime(y.Year, y.Month, y.Day, y.Hour, y.Minute, 0) - New DateTime(x.Year, x.Month, x.Day, x.Hour, x.Minute, 0)).TotalMinutes))
-                    Case "second", "ss", "s" : Return CLng(Math.Round((y.AddMilliseconds(-y.Millisecond) - x.AddMilliseconds(-x.Millisecond)).TotalSeconds))
-                    Case Else : Return CLng((y - x).TotalMilliseconds)
-                End Select
-            Case "DATEPART"
-                Dim x = D(a(2))
-                Select Case CStr(a(1))
-                    Case "year", "yy", "yyyy" : Return CLng(x.Year)
-                    Case "quarter", "qq", "q" : Return CLng((x.Month + 2) \ 3)
-                    Case "month", "mm", "m" : Return CLng(x.Month)
-                    Case "dayofyear", "dy", "y" : Return CLng(x.DayOfYear)
-                    Case "day", "dd", "d" : Return CLng(x.Day)
-                    Case "weekday", "dw" : Return CLng(x.DayOfWeek) + 1
-                    Case "hour", "hh" : Return CLng(x.Hour)
-                    Case "minute", "mi", "n" : Return CLng(x.Minute)
-                    Case "second", "ss", "s" : Return CLng(x.Second)
-                    Case Else : Return CLng(x.Millisecond)
-                End Select
         End Select
         Throw New SqlErr(195, "'" & f & "' is not a recognized built-in function name.")
     End Function

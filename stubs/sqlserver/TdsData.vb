@@ -184,7 +184,8 @@ Friend Class TdsReader
 
     ' One RPC parameter: name, status flags, TYPE_INFO and value; TypeName as SQL Server would declare it.
     Function Param() As SqlParam
-        Dim p As New SqlParam With {.Name = BVarChar(), .IsOutput = (B() And 1) <> 0}
+        Dim p As New SqlParam With {.Name = BVarChar()}
+        B()
         Dim t = B(), v As Object = DBNull.Value
         Select Case t
             Case &H26
@@ -282,11 +283,11 @@ Friend Class TdsReader
         End Try
     End Function
 
-    ' "@a int, @b nvarchar(10) OUTPUT, @c decimal(18,2)" -> name to type.
+    ' "@a int, @b nvarchar(10), @c decimal(18,2)" -> name to type.
     Shared Function ParseDeclarations(s As String) As Dictionary(Of String, String)
         Dim r As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each m As Match In Regex.Matches(If(s, ""), "(@[^\s,]+)\s+([^,(]+(\([^)]*\))?)")
-            r(m.Groups(1).Value) = Regex.Replace(m.Groups(2).Value.Trim(), "\s+(output|out)$", "", RegexOptions.IgnoreCase)
+            r(m.Groups(1).Value) = m.Groups(2).Value.Trim()
         Next
         Return r
     End Function
