@@ -225,7 +225,7 @@ Partial Friend Class Eng
         For Each c In cols
             Dim t = c.T, n = If(t.N = "null", "int", If(t.N = "varchar", "nvarchar", If(t.N = "char", "nchar", t.N)))
             rs.Columns.Add(New SqlColumn With {.Name = c.Name, .TypeName = n, .MaxLength = If(t.IsStr(), If(t.L < 0 OrElse t.L > 4000, -1, Math.Max(1, t.L)), 0),
-                           .Precision = If(t.N = "decimal", t.P, If(t.N = "money", CByte(19), CByte(0))), .Scale = If(t.N = "decimal", t.S, If(t.N = "money", CByte(4), CByte(0)))})
+                           .Precision = If(t.N = "decimal", t.P, CByte(0)), .Scale = If(t.N = "decimal", t.S, CByte(0))})
         Next
         For Each r In rows
             rs.Rows.Add(r.Select(Function(v, i) ToNet(v, cols(i).T)).ToArray())

@@ -1,5 +1,5 @@
 ' Stands in for SQL Server's data types, implicit/explicit conversions and the Korean_Wansung_CI_AS
-' collation: values live in SQLite as Long (int types, bit), Double (decimal, float, money) or String
+' collation: values live in SQLite as Long (int types, bit), Double (decimal) or String
 ' (text; date/datetime as 'yyyy-MM-dd HH:mm:ss.fff').
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -21,7 +21,7 @@ Friend Class TT
         Me.N = n : Me.L = l : Me.P = p : Me.S = s
     End Sub
     Public Shared ReadOnly Int As New TT("int"), BigInt As New TT("bigint"), Null As New TT("null"),
-        DateTimeT As New TT("datetime"), Float As New TT("float"), Bit As New TT("bit")
+        DateTimeT As New TT("datetime"), Bit As New TT("bit")
     Public Shared Function Str(l As Integer, Optional uni As Boolean = True) As TT
         Return New TT(If(uni, "nvarchar", "varchar"), l)
     End Function
@@ -32,16 +32,16 @@ Friend Class TT
         Return N = "nchar" OrElse N = "char"
     End Function
     Public Function IsInt() As Boolean
-        Return N = "int" OrElse N = "bigint" OrElse N = "smallint" OrElse N = "tinyint" OrElse N = "bit"
+        Return N = "int" OrElse N = "bigint" OrElse N = "bit"
     End Function
     Public Function IsNum() As Boolean
-        Return IsInt() OrElse N = "decimal" OrElse N = "float" OrElse N = "money"
+        Return IsInt() OrElse N = "decimal"
     End Function
     Public Function IsDate() As Boolean
         Return N = "date" OrElse N = "datetime"
     End Function
     Public Function Rank() As Integer
-        Return Array.IndexOf({"null", "char", "varchar", "nchar", "nvarchar", "bit", "tinyint", "smallint", "int", "bigint", "money", "decimal", "float", "date", "datetime"}, N)
+        Return Array.IndexOf({"null", "char", "varchar", "nchar", "nvarchar", "bit", "int", "bigint", "decimal", "date", "datetime"}, N)
     End Function
     Public Function Code() As String
         If IsStr() Then Return N & "(" & If(L < 0, "max", L.ToString()) & ")"
@@ -77,18 +77,10 @@ Friend Class TT
     ' a/b: the type's parameters, -2 when not given, -1 for max
     Public Shared Function Make(name As String, a As Integer, b As Integer, defLen As Integer) As TT
         Select Case name
-            Case "int", "integer" : Return Int
-            Case "bigint", "smallint", "tinyint", "bit", "date", "datetime", "float", "money" : Return New TT(name)
-            Case "real" : Return Float
-            Case "smallmoney" : Return New TT("money")
-            Case "datetime2", "smalldatetime", "datetimeoffset" : Return DateTimeT
+            Case "int" : Return Int
+            Case "bigint", "bit", "date", "datetime" : Return New TT(name)
             Case "decimal", "numeric" : Return New TT("decimal", 0, CByte(If(a > 0, a, 18)), CByte(If(b >= 0, b, 0)))
             Case "nvarchar", "varchar", "nchar", "char" : Return New TT(name, If(a = -2, defLen, a))
-            Case "text", "xml" : Return New TT("varchar", -1)
-            Case "ntext" : Return New TT("nvarchar", -1)
-            Case "sysname" : Return New TT("nvarchar", 128)
-            Case "uniqueidentifier" : Return New TT("nchar", 36)
-            Case "time" : Return New TT("nvarchar", 16)
         End Select
         Throw New SqlErr(2715, "Column, parameter, or variable: Cannot find data type " & name & ".")
     End Function
@@ -126,28 +118,10 @@ Friend Module Conv
     End Function
     Public Function FmtDate(s As String, isDateOnly As Boolean, style As Integer) As String
         Dim d = DateTime.ParseExact(s, "yyyy-MM-dd HH:mm:ss.fff", Inv)
+        If isDateOnly Then Return d.ToString("yyyy-MM-dd", Inv)
+        If style = 25 Then Return d.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv)
+        If style <> 0 Then Throw New SqlErr(281, style & " is not a valid style number when converting from datetime to a character string.")
         Dim mdy = d.ToString("MMM", Inv) & " " & d.Day.ToString().PadLeft(2) & " " & d.ToString("yyyy", Inv)
-        If isDateOnly Then
-            Select Case style
-                Case 0, 100 : If style = 100 Then Return mdy
-                Case 101 : Return d.ToString("MM/dd/yyyy", Inv)
-                Case 102 : Return d.ToString("yyyy.MM.dd", Inv)
-                Case 111 : Return d.ToString("yyyy/MM/dd", Inv)
-                Case 112 : Return d.ToString("yyyyMMdd", Inv)
-            End Select
-            Return d.ToString("yyyy-MM-dd", Inv)
-        End If
-        Select Case style
-            Case 20, 120 : Return d.ToString("yyyy-MM-dd HH:mm:ss", Inv)
-            Case 21, 25, 121 : Return d.ToString("yyyy-MM-dd HH:mm:ss.fff", Inv)
-            Case 23 : Return d.ToString("yyyy-MM-dd", Inv)
-            Case 101 : Return d.ToString("MM/dd/yyyy", Inv)
-            Case 102 : Return d.ToString("yyyy.MM.dd", Inv)
-            Case 108 : Return d.ToString("HH:mm:ss", Inv)
-            Case 111 : Return d.ToString("yyyy/MM/dd", Inv)
-            Case 112 : Return d.ToString("yyyyMMdd", Inv)
-            Case 126 : Return d.ToString("yyyy-MM-ddTHH:mm:ss.fff", Inv)
-        End Select
         Return mdy & " " & d.ToString("%h", Inv).PadLeft(2) & d.ToString(":mm", Inv) & d.ToString("tt", Inv)
     End Function
 
@@ -156,18 +130,14 @@ Friend Module Conv
         If v Is Nothing OrElse TypeOf v Is DBNull Then Return Nothing
         If TypeOf v Is Boolean Then Return If(CBool(v), 1L, 0L)
         If TypeOf v Is DateTime Then Return NormDate(CDate(v))
-        If TypeOf v Is Decimal OrElse TypeOf v Is Single OrElse TypeOf v Is Double Then Return CDbl(v)
+        If TypeOf v Is Decimal Then Return CDbl(v)
         If TypeOf v Is String Then Return v
-        If TypeOf v Is Char Then Return CStr(v)
-        If TypeOf v Is Guid Then Return v.ToString()
-        If TypeOf v Is Byte() Then Return Text.Encoding.UTF8.GetString(DirectCast(v, Byte()))
         Return Convert.ToInt64(v)
     End Function
     Public Function NetType(v As Object) As TT
         If v Is Nothing OrElse TypeOf v Is DBNull Then Return TT.Null
         If TypeOf v Is Boolean Then Return TT.Bit
         If TypeOf v Is DateTime Then Return TT.DateTimeT
-        If TypeOf v Is Double OrElse TypeOf v Is Single Then Return TT.Float
         If TypeOf v Is Decimal Then Return New TT("decimal", 0, 38, 10)
         If TypeOf v Is String Then Return TT.Str(Math.Max(1, CStr(v).Length))
         Return TT.BigInt
@@ -178,11 +148,8 @@ Friend Module Conv
         Select Case t.N
             Case "int", "null" : Return CInt(v)
             Case "bigint" : Return CLng(v)
-            Case "smallint" : Return CShort(v)
-            Case "tinyint" : Return CByte(v)
             Case "bit" : Return CLng(v) <> 0
-            Case "decimal", "money" : Return Math.Round(CDec(v), If(t.N = "money", 4, CInt(t.S)))
-            Case "float" : Return CDbl(v)
+            Case "decimal" : Return Math.Round(CDec(v), CInt(t.S))
             Case "date", "datetime" : Return DateTime.ParseExact(CStr(v), "yyyy-MM-dd HH:mm:ss.fff", Inv)
         End Select
         Return CStr(v)
@@ -190,7 +157,7 @@ Friend Module Conv
 
     Private Function ErrConv(v As Object, f As TT, t As TT) As SqlErr
         If t.IsDate() Then Return New SqlErr(241, "Conversion failed when converting date and/or time from character string.")
-        If t.N = "decimal" OrElse t.N = "money" Then Return New SqlErr(8114, "Error converting data type " & f.N & " to numeric.")
+        If t.N = "decimal" Then Return New SqlErr(8114, "Error converting data type " & f.N & " to numeric.")
         Return New SqlErr(245, "Conversion failed when converting the " & If(f.IsStr(), f.N, "nvarchar") & " value '" & CStr(v) & "' to data type " & t.N & ".")
     End Function
 
@@ -198,7 +165,6 @@ Friend Module Conv
         If TypeOf v Is Double Then
             Dim d = CDbl(v)
             If f.N = "decimal" Then Return d.ToString("F" & f.S, Inv)
-            If f.N = "money" Then Return d.ToString("F2", Inv)
             Return d.ToString("R", Inv)
         End If
         Return Convert.ToString(v, Inv)
@@ -207,9 +173,8 @@ Friend Module Conv
     ' converts a storage value of type f into type t. store: into a table column (too long raises 8152)
     Public Function Cv(v As Object, f As TT, t As TT, Optional style As Integer = -1, Optional store As Boolean = False) As Object
         If v Is Nothing OrElse TypeOf v Is DBNull Then Return Nothing
-        If TypeOf v Is Integer OrElse TypeOf v Is Short OrElse TypeOf v Is Byte OrElse TypeOf v Is Boolean Then v = CLng(v)
-        If TypeOf v Is Single OrElse TypeOf v Is Decimal Then v = CDbl(v)
-        If TypeOf v Is Byte() Then v = Text.Encoding.UTF8.GetString(DirectCast(v, Byte()))
+        If TypeOf v Is Integer OrElse TypeOf v Is Boolean Then v = CLng(v)
+        If TypeOf v Is Decimal Then v = CDbl(v)
         If t.IsStr() Then
             Dim s As String
             If TypeOf v Is String AndAlso f.IsDate() Then
@@ -250,8 +215,6 @@ Friend Module Conv
             Select Case t.N
                 Case "bit" : Return If(r <> 0, 1L, 0L)
                 Case "int" : If r > Integer.MaxValue OrElse r < Integer.MinValue Then Throw New SqlErr(8115, "Arithmetic overflow error converting expression to data type int.")
-                Case "smallint" : If r > Short.MaxValue OrElse r < Short.MinValue Then Throw New SqlErr(8115, "Arithmetic overflow error converting expression to data type smallint.")
-                Case "tinyint" : If r > 255 OrElse r < 0 Then Throw New SqlErr(8115, "Arithmetic overflow error converting expression to data type tinyint.")
             End Select
             Return r
         End If
@@ -262,12 +225,9 @@ Friend Module Conv
             ElseIf f.IsDate() Then
                 d = (DateTime.ParseExact(CStr(v), "yyyy-MM-dd HH:mm:ss.fff", Inv) - New DateTime(1900, 1, 1)).TotalDays
             ElseIf Not Double.TryParse(CStr(v).Trim(), NumberStyles.Float, Inv, d) Then
-                If CStr(v).Trim() = "" AndAlso t.N = "float" Then Return 0.0
                 Throw ErrConv(v, f, t)
             End If
-            If t.N = "decimal" Then d = Math.Round(d, t.S, MidpointRounding.AwayFromZero)
-            If t.N = "money" Then d = Math.Round(d, 4, MidpointRounding.AwayFromZero)
-            Return d
+            Return Math.Round(d, t.S, MidpointRounding.AwayFromZero)
         End If
         If t.IsDate() Then
             Dim d As DateTime
@@ -293,7 +253,7 @@ Friend Module Conv
             Return False
         End If
         If f.IsInt() AndAlso t.IsInt() Then Return t.N = "bit" OrElse f.Rank() > t.Rank() OrElse store
-        If f.IsInt() AndAlso (t.N = "float" OrElse t.N = "decimal" OrElse t.N = "money") Then Return store
+        If f.IsInt() AndAlso t.N = "decimal" Then Return store
         If f.N = "date" AndAlso t.N = "datetime" Then Return False
         Return True
     End Function

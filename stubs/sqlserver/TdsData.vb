@@ -51,7 +51,7 @@ Friend Class TdsWriter
     Private Shared Function Kind(c As SqlColumn) As String
         Dim t = If(c.TypeName, "").ToLowerInvariant()
         Select Case t
-            Case "int", "bigint", "smallint", "tinyint", "bit", "date", "datetime", "smalldatetime", "decimal", "numeric", "float", "real", "money", "smallmoney", "nchar", "char"
+            Case "int", "bigint", "bit", "date", "datetime", "decimal", "nchar"
                 Return t
             Case "nvarchar", "varchar"
                 Return If(c.MaxLength > 0 AndAlso c.MaxLength <= 4000, "nvarchar", "max")
@@ -66,15 +66,11 @@ Friend Class TdsWriter
             Select Case Kind(c)
                 Case "int" : B(&H26) : B(4)
                 Case "bigint" : B(&H26) : B(8)
-                Case "smallint" : B(&H26) : B(2)
-                Case "tinyint" : B(&H26) : B(1)
                 Case "bit" : B(&H68) : B(1)
                 Case "date" : B(&H28)
-                Case "datetime", "smalldatetime" : B(&H6F) : B(8)
-                Case "decimal", "numeric" : B(&H6A) : B(17) : B(If(c.Precision = 0, 18, c.Precision)) : B(c.Scale)
-                Case "float", "real" : B(&H6D) : B(8)
-                Case "money", "smallmoney" : B(&H6E) : B(8)
-                Case "nchar", "char" : B(&HEF) : U16(2 * Math.Max(1, Math.Min(c.MaxLength, 4000))) : Bytes(Collation)
+                Case "datetime" : B(&H6F) : B(8)
+                Case "decimal" : B(&H6A) : B(17) : B(If(c.Precision = 0, 18, c.Precision)) : B(c.Scale)
+                Case "nchar" : B(&HEF) : U16(2 * Math.Max(1, Math.Min(c.MaxLength, 4000))) : Bytes(Collation)
                 Case "nvarchar" : B(&HE7) : U16(2 * c.MaxLength) : Bytes(Collation)
                 Case Else : B(&HE7) : U16(&HFFFF) : Bytes(Collation)
             End Select
@@ -88,7 +84,7 @@ Friend Class TdsWriter
             Dim v = values(i), c = cols(i), k = Kind(c)
             If v Is Nothing OrElse TypeOf v Is DBNull Then
                 Select Case k
-                    Case "nchar", "char", "nvarchar" : U16(&HFFFF)
+                    Case "nchar", "nvarchar" : U16(&HFFFF)
                     Case "max" : I64(-1)
                     Case Else : B(0)
                 End Select
@@ -97,23 +93,17 @@ Friend Class TdsWriter
             Select Case k
                 Case "int" : B(4) : I32(Convert.ToInt32(v))
                 Case "bigint" : B(8) : I64(Convert.ToInt64(v))
-                Case "smallint" : B(2) : U16(Convert.ToInt16(v))
-                Case "tinyint" : B(1) : B(Convert.ToByte(v))
                 Case "bit" : B(1) : B(If(Convert.ToBoolean(v), 1, 0))
                 Case "date" : B(3) : Dim d = CInt((Convert.ToDateTime(v).Date - Date.MinValue).TotalDays) : B(d) : B(d >> 8) : B(d >> 16)
-                Case "datetime", "smalldatetime"
+                Case "datetime"
                     Dim dt = Convert.ToDateTime(v), ticks = CLng(Math.Round(dt.TimeOfDay.TotalMilliseconds * 0.3)), days = CInt((dt.Date - #1/1/1900#).TotalDays)
                     If ticks >= 25920000 Then ticks = 0 : days += 1
                     B(8) : I32(days) : I32(CInt(ticks))
-                Case "decimal", "numeric"
+                Case "decimal"
                     Dim m = Math.Round(Convert.ToDecimal(v), c.Scale, MidpointRounding.AwayFromZero)
                     Dim bits = Decimal.GetBits(Decimal.Truncate(Math.Abs(m) * CDec(Math.Pow(10, c.Scale))))
                     B(17) : B(If(m < 0, 0, 1)) : I32(bits(0)) : I32(bits(1)) : I32(bits(2)) : I32(0)
-                Case "float", "real" : B(8) : Bytes(BitConverter.GetBytes(Convert.ToDouble(v)))
-                Case "money", "smallmoney"
-                    Dim n = CLng(Math.Round(Convert.ToDecimal(v) * 10000D))
-                    B(8) : I32(CInt(n >> 32)) : Bytes(BitConverter.GetBytes(CUInt(n And &HFFFFFFFFL)))
-                Case "nchar", "char", "nvarchar"
+                Case "nchar", "nvarchar"
                     Dim s = Convert.ToString(v)
                     If k <> "nvarchar" AndAlso c.MaxLength > 0 Then s = s.PadRight(c.MaxLength)
                     U16(2 * s.Length) : Bytes(Encoding.Unicode.GetBytes(s))
@@ -182,7 +172,7 @@ Friend Class TdsReader
         Return ms.ToArray()
     End Function
 
-    ' One RPC parameter: name, status flags, TYPE_INFO and value; TypeName as SQL Server would declare it.
+    ' One RPC parameter (Int32/Int64, Boolean, DateTime or String from SqlClient): name, status flags, TYPE_INFO and value.
     Function Param() As SqlParam
         Dim p As New SqlParam With {.Name = BVarChar()}
         B()
@@ -190,97 +180,31 @@ Friend Class TdsReader
         Select Case t
             Case &H26
                 Dim n = B(), l = B()
-                p.TypeName = Choose(If(n = 8, 4, n \ 2 + 1), "tinyint", "smallint", "int", "bigint").ToString()
-                Select Case l
-                    Case 1 : v = CByte(B())
-                    Case 2 : v = BitConverter.ToInt16(Take(2), 0)
-                    Case 4 : v = I32()
-                    Case 8 : v = BitConverter.ToInt64(Take(8), 0)
-                End Select
+                p.TypeName = If(n = 8, "bigint", "int")
+                If l = 4 Then v = I32()
+                If l = 8 Then v = BitConverter.ToInt64(Take(8), 0)
             Case &H68
                 B() : p.TypeName = "bit"
                 If B() = 1 Then v = B() <> 0
-            Case &H6D
-                B() : p.TypeName = "float"
-                Dim l = B()
-                If l = 4 Then v = CDbl(BitConverter.ToSingle(Take(4), 0))
-                If l = 8 Then v = BitConverter.ToDouble(Take(8), 0)
-            Case &H6E
-                B() : p.TypeName = "money"
-                Dim l = B()
-                If l = 4 Then v = I32() / 10000D
-                If l = 8 Then v = ((CLng(I32()) << 32) Or (I32() And &HFFFFFFFFL)) / 10000D
             Case &H6F
                 B() : p.TypeName = "datetime"
-                Dim l = B()
-                If l = 8 Then v = #1/1/1900#.AddDays(I32()).AddMilliseconds(Math.Round((I32() And &HFFFFFFFFL) / 0.3))
-                If l = 4 Then v = #1/1/1900#.AddDays(U16()).AddMinutes(U16())
-            Case &H28
-                p.TypeName = "date"
-                If B() = 3 Then v = Date.MinValue.AddDays(B() Or (B() << 8) Or (B() << 16))
-            Case &H2A
-                Dim scale = B(), l = B()
-                p.TypeName = "datetime2"
-                If l > 0 Then
-                    Dim tb = Take(l - 3), units = 0L
-                    For i = tb.Length - 1 To 0 Step -1 : units = (units << 8) Or tb(i) : Next
-                    v = Date.MinValue.AddDays(B() Or (B() << 8) Or (B() << 16)).AddTicks(units * CLng(Math.Pow(10, 7 - scale)))
-                End If
-            Case &H6A, &H6C
-                B()
-                Dim prec = B(), scale = B(), l = B()
-                p.TypeName = "decimal(" & prec & "," & scale & ")"
-                If l > 0 Then
-                    Dim neg = B() = 0, mag = Take(l - 1), w(3) As Integer
-                    Array.Resize(mag, 16)
-                    For i = 0 To 3 : w(i) = BitConverter.ToInt32(mag, 4 * i) : Next
-                    v = New Decimal(w(0), w(1), w(2), neg, CByte(scale))
-                End If
-            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
-                Dim max = U16(), isText = t <> &HA5 AndAlso t <> &HAD, uni = t = &HE7 OrElse t = &HEF
-                Dim coll = If(isText, Take(5), Nothing)
-                Dim raw As Byte()
+                If B() = 8 Then v = #1/1/1900#.AddDays(I32()).AddMilliseconds(Math.Round((I32() And &HFFFFFFFFL) / 0.3))
+            Case &HE7
+                Dim max = U16(), raw As Byte()
+                Take(5)
                 If max = &HFFFF Then
                     raw = Plp()
                 Else
                     Dim l = U16()
                     raw = If(l = &HFFFF, Nothing, Take(l))
                 End If
-                Dim name = Select_(t)
-                p.TypeName = name & If(max = &HFFFF, "(max)", "(" & If(uni, max \ 2, max) & ")")
-                If raw IsNot Nothing Then
-                    If uni Then
-                        v = Encoding.Unicode.GetString(raw)
-                    ElseIf isText Then
-                        v = AnsiEncoding(coll).GetString(raw)
-                    Else
-                        v = raw
-                    End If
-                End If
+                p.TypeName = "nvarchar" & If(max = &HFFFF, "(max)", "(" & max \ 2 & ")")
+                If raw IsNot Nothing Then v = Encoding.Unicode.GetString(raw)
             Case Else
                 Throw New NotSupportedException("RPC parameter type 0x" & t.ToString("X2") & " is not supported by the stand-in")
         End Select
         p.Value = v
         Return p
-    End Function
-
-    Private Shared Function Select_(t As Integer) As String
-        Select Case t
-            Case &HE7 : Return "nvarchar"
-            Case &HEF : Return "nchar"
-            Case &HA7 : Return "varchar"
-            Case &HAF : Return "char"
-            Case &HA5 : Return "varbinary"
-        End Select
-        Return "binary"
-    End Function
-
-    Private Shared Function AnsiEncoding(coll As Byte()) As Encoding
-        Try
-            Return Encoding.GetEncoding(New Globalization.CultureInfo(BitConverter.ToInt32(coll, 0) And &HFFFFF).TextInfo.ANSICodePage)
-        Catch
-            Return Encoding.GetEncoding(949)
-        End Try
     End Function
 
     ' "@a int, @b nvarchar(10), @c decimal(18,2)" -> name to type.
