@@ -158,7 +158,7 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub CardIsAssignedAndReturnedAsLostWhileACancelledReasonChangesNothing()
+    Public Sub CardIsAssignedAndARecoveredOneIsNotHandedOutAgainWhileACancelledReasonChangesNothing()
         OwnCatalog()
         Dim id = NewUser("현장", "사용자")
         Scalar("INSERT INTO RF_CARD_INFO (PRINTED_NUM, RFID_KEY) VALUES (10000002, N'AAAA0002'), (10000001, N'AAAA0001')")
@@ -175,13 +175,18 @@ Public Class RegistrationTests
         Assert.Equal(0, Scalar("SELECT CARD_STATUS FROM RF_CARD_INFO WHERE PRINTED_NUM = 10000001"))
         Answer(DialogResult.OK)
         OnForm(Of fm회수처리원인선택)(Sub(d)
-                                     SelectRow(d.fgrid회수처리원인선택, "회수원인", "분실")
+                                     SelectRow(d.fgrid회수처리원인선택, "회수원인", "파손")
                                      d.btnSelect.PerformClick()
                                  End Sub)
         f.ts카드분실파손처리.PerformClick()
-        Assert.Equal(1, Scalar("SELECT CARD_STATUS FROM RF_CARD_INFO WHERE PRINTED_NUM = 10000001"))
+        Assert.Equal(2, Scalar("SELECT CARD_STATUS FROM RF_CARD_INFO WHERE PRINTED_NUM = 10000001"))
         Assert.Equal(0, Scalar("SELECT USER_ASSIGNED_CARD FROM RF_CARD_INFO WHERE PRINTED_NUM = 10000001"))
         Assert.Equal(0, Scalar("SELECT COUNT(*) FROM RF_CARD_USER_INFO WHERE USER_ID = @p0", id))
+        ' the recovered card is not handed out again: the next one is
+        SelectRow(f.fgrid사용자등록및카드할당개별작업, "사용자ID", id)
+        Answer(DialogResult.OK, DialogResult.OK)
+        f.ts카드할당.PerformClick()
+        Assert.Equal("AAAA0002", Scalar("SELECT RFID_KEY FROM RF_CARD_USER_INFO WHERE USER_ID = @p0", id))
         f.Dispose()
         Connect()
     End Sub
@@ -203,6 +208,7 @@ Public Class RegistrationTests
                           End Sub)
         f.ts사용종료일지정.PerformClick()
         Assert.Equal(DateSerial(y, 3, 0), Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", id))
+        Assert.True(f.Enabled)
         Answer(DialogResult.OK, DialogResult.OK)
         f.ts수량초기화.PerformClick()
         Assert.Equal(7, Scalar("SELECT MONTH_REST_CNT FROM RF_CARD_INFO WHERE RFID_KEY = N'BBBB0001'"))

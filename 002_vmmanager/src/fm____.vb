@@ -8,6 +8,7 @@ Public Class fm년월선택
         ReciveValue3 = ym.YearMonth
         ReciveValue4 = ym.Year  '년
         ReciveValue5 = ym.Month  '월
+        Me.DialogResult = DialogResult.OK
         Me.Dispose()
     End Sub
 

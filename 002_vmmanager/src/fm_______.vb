@@ -300,12 +300,12 @@ Public Class fm사용자카드할당
             mySQL += "DECLARE @PRINTED_NUM   NVARCHAR(8)     " & vbCrLf
             mySQL += "DECLARE @REG_DATE      DATE            " & vbCrLf
             '아래, 현재 카드 미배정(보유) 수량이 0이거나 비정상인 데이터가 있을 경우 에러발생 가능함. 주의 필요
-            mySQL += "SET @RFID_KEY    = ( SELECT CAIF.RFID_KEY    FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0) )           " & vbCrLf
+            mySQL += "SET @RFID_KEY    = ( SELECT CAIF.RFID_KEY    FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0 AND CARD_STATUS = 0) )           " & vbCrLf
             ' Both SET lines look up the same lowest PRINTED_NUM among cards with
-            ' USER_ASSIGNED_CARD = 0. If no unused card is left, both variables stay NULL. If two
+            ' USER_ASSIGNED_CARD = 0 and CARD_STATUS = 0. If no unused card is left, both variables stay NULL. If two
             ' cards share that number, the scalar subquery returns more than one row and SQL
             ' Server raises an error.
-            mySQL += "SET @PRINTED_NUM = ( SELECT CAIF.PRINTED_NUM FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0) )           " & vbCrLf
+            mySQL += "SET @PRINTED_NUM = ( SELECT CAIF.PRINTED_NUM FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0 AND CARD_STATUS = 0) )           " & vbCrLf
             ' Parsing to Integer means only a number is written into the statement. A non-numeric
             ' ID throws, and the Catch returns an empty string.
             mySQL += "SET @USER_ID     = " & Integer.Parse(USER_ID).ToString() & "     " & vbCrLf

@@ -193,7 +193,7 @@ Public Class fm사용자등록및카드할당개별
     End Function
 
     ''' <summary>
-    ''' Builds one batch that picks the unassigned card (USER_ASSIGNED_CARD = 0) with the smallest
+    ''' Builds one batch that picks the unassigned, usable card (USER_ASSIGNED_CARD = 0, CARD_STATUS = 0) with the smallest
     ''' PRINTED_NUM and links it to the user. Both SET statements use the same MIN subquery, so
     ''' RFID_KEY and PRINTED_NUM come from the same card row. If no card is free, both variables
     ''' stay NULL, so the caller checks the free-card count before running this. The final SELECT
@@ -212,8 +212,8 @@ Public Class fm사용자등록및카드할당개별
             strSql = strSql + "DECLARE @RFID_KEY      NVARCHAR(8)     " + vbCrLf
             strSql = strSql + "DECLARE @PRINTED_NUM   NVARCHAR(8)     " + vbCrLf
             strSql = strSql + "DECLARE @REG_DATE      DATE            " + vbCrLf
-            strSql = strSql + "SET @RFID_KEY    = ( SELECT CAIF.RFID_KEY    FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0) )           " + vbCrLf
-            strSql = strSql + "SET @PRINTED_NUM = ( SELECT CAIF.PRINTED_NUM FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0) )           " + vbCrLf
+            strSql = strSql + "SET @RFID_KEY    = ( SELECT CAIF.RFID_KEY    FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0 AND CARD_STATUS = 0) )           " + vbCrLf
+            strSql = strSql + "SET @PRINTED_NUM = ( SELECT CAIF.PRINTED_NUM FROM RF_CARD_INFO CAIF WHERE CAIF.PRINTED_NUM = (SELECT MIN(PRINTED_NUM) AS MINNUM FROM RF_CARD_INFO WHERE USER_ASSIGNED_CARD = 0 AND CARD_STATUS = 0) )           " + vbCrLf
             strSql = strSql + "SET @USER_ID     = " + SqlLiteral(USER_ID) + "     " + vbCrLf
             strSql = strSql + "SET @REG_DATE    = GETDATE()           " + vbCrLf
             strSql = strSql + "INSERT INTO [RF_CARD_USER_INFO]        " + vbCrLf
