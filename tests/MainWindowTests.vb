@@ -254,6 +254,7 @@ Public Class MainWindowTests
             Assert.Equal(CInt(Scalar("SELECT PRINTED_NUM FROM RF_CARD_INFO WHERE RFID_KEY = @p0", CardKey("홍길동"))), CInt(g(r, "카드번호")))
             Assert.Equal({"가람현장", "1", "2", "3", "발급"}, {"현장명", "학년", "반", "번호", "발급상태"}.Select(Function(c) CStr(g(r, c))))
             Assert.Equal("미발급", g(RowOf(g, "사용자명", "성춘향"), "발급상태"))
+            Assert.False(g.Cols("USER_ID").Visible)
         End Using
     End Sub
 

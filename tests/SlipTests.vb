@@ -86,6 +86,7 @@ Public Class SlipTests
             AddLine(f.fGrid, a, 20, "입고수량")
             AddLine(f.fGrid, b, 7, "입고수량")
             Assert.Equal("대형", f.fGrid(1, "규격"))
+            Assert.False(f.fGrid.Cols("SUBKEY").Visible OrElse f.fGrid.Cols("품목코드").AllowEditing OrElse f.fGrid.Cols("규격").AllowEditing)
             Push(f, "btnSave")
             Dim no = CStr(Scalar("SELECT 전표번호 FROM 입고전표 WHERE 매입처코드 = @p0", code))
             Assert.Equal("41010001", no)

@@ -257,7 +257,6 @@ Partial Public Class fmMain
         Me.보유카드발급현황리스트TableAdapter.Fill(Me.CARDDB_999DataSet.보유카드발급현황리스트)
         ' Numbering is redone after each Fill so it matches the refreshed rows.
         vmmanager.GridNumbering(fgrid보유카드발급현황)
-        fgrid보유카드발급현황.AutoSizeCols()
     End Sub
 
 #End Region

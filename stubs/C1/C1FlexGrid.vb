@@ -6,6 +6,7 @@ Imports System.Data
 Imports System.Drawing
 Imports System.IO
 Imports System.Linq
+Imports System.Text
 Imports System.Windows.Forms
 Imports NPOI.HSSF.UserModel
 
@@ -148,23 +149,28 @@ Namespace C1.Win.C1FlexGrid
         End Function
 
         ' ---- column layout, binding ----
-        ' ColumnInfo: "|"-separated entries Name[:Caption[:flags]] from column 0; flags H = hidden, R = read-only.
-        ' A designer string "N,...,Columns:..." sets only the column count N.
+        ' ColumnInfo as the designer writes it: "count,fixed,...,Columns:" then per column index{Key:value;...} and a tab.
+        ' The count and the keys Name, Caption, Width, Visible and AllowEditing are read; other keys (Style...) are ignored.
         Public WriteOnly Property ColumnInfo As String
             Set(value As String)
                 If String.IsNullOrEmpty(value) Then Return
                 Dim n As Integer
-                If value.Contains("Columns:") Then
-                    If Integer.TryParse(value.Split(","c)(0), n) Then Cols.Count = n
-                    Return
-                End If
-                Dim parts = value.Split("|"c)
-                Cols.Count = parts.Length
-                For i = 0 To parts.Length - 1
-                    Dim p = parts(i).Split(New Char() {":"c}, 3)
-                    Cols.L(i).Name = p(0)
-                    Cols.L(i).Caption = p(Math.Min(p.Length - 1, 1))
-                    If p.Length = 3 Then Cols.L(i).Visible = Not p(2).Contains("H") : Cols.L(i).AllowEditing = Not p(2).Contains("R")
+                If Integer.TryParse(value.Split(","c)(0), n) Then Cols.Count = n
+                Dim at = value.IndexOf("Columns:")
+                If at < 0 Then Return
+                For Each m As RegularExpressions.Match In RegularExpressions.Regex.Matches(value.Substring(at + 8), "(\d+)\{((?:""[^""]*""|[^}""])*)\}")
+                    Dim i = CInt(m.Groups(1).Value)
+                    If i >= Cols.Count Then Continue For
+                    For Each kv As RegularExpressions.Match In RegularExpressions.Regex.Matches(m.Groups(2).Value, "(\w+):(""[^""]*""|[^;]*);")
+                        Dim v = kv.Groups(2).Value.Trim(""""c)
+                        Select Case kv.Groups(1).Value
+                            Case "Name" : Cols.L(i).Name = v
+                            Case "Caption" : Cols.L(i).Caption = v
+                            Case "Width" : Cols.L(i).Width = CInt(v)
+                            Case "Visible" : Cols.L(i).Visible = CBool(v)
+                            Case "AllowEditing" : Cols.L(i).AllowEditing = CBool(v)
+                        End Select
+                    Next
                 Next
             End Set
         End Property
@@ -201,7 +207,7 @@ Namespace C1.Win.C1FlexGrid
             For Each c In old
                 c.Prop = Nothing
             Next
-            If _list Is Nothing Then
+            If _list Is Nothing OrElse ListBindingHelper.GetListItemProperties(_list).Count = 0 Then ' no fields yet: the columns stay
                 _stale = False
                 TrimData()
                 Changed()
