@@ -157,10 +157,8 @@ Namespace C1.Win.C1FlexGrid
                 Dim n As Integer
                 If Integer.TryParse(value.Split(","c)(0), n) Then Cols.Count = n
                 Dim at = value.IndexOf("Columns:")
-                If at < 0 Then Return
                 For Each m As RegularExpressions.Match In RegularExpressions.Regex.Matches(value.Substring(at + 8), "(\d+)\{((?:""[^""]*""|[^}""])*)\}")
                     Dim i = CInt(m.Groups(1).Value)
-                    If i >= Cols.Count Then Continue For
                     For Each kv As RegularExpressions.Match In RegularExpressions.Regex.Matches(m.Groups(2).Value, "(\w+):(""[^""]*""|[^;]*);")
                         Dim v = kv.Groups(2).Value.Trim(""""c)
                         Select Case kv.Groups(1).Value
