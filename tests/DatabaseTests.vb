@@ -31,6 +31,21 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub OnAClosedConnectionEachCommandGivesMinusOne()
+        Connect()
+        Assert.Equal(0, RunQryUpdate("UPDATE RF_VM_INFO SET NET_INFO = NULL WHERE VM_SERIAL = -1"))
+        OleCon.Close()
+        Try
+            Assert.Equal(-1, RunQryInsert("INSERT INTO RF_VM_INFO (VM_SERIAL) VALUES (970031)"))
+            Assert.Equal(-1, RunQryUpdate("UPDATE RF_VM_INFO SET NET_INFO = NULL WHERE VM_SERIAL = -1"))
+            Assert.Equal(-1, RunQryDelete("DELETE FROM RF_VM_INFO WHERE VM_SERIAL = -1"))
+            Assert.Equal(-1, RunQueryExecute("DELETE FROM RF_VM_INFO WHERE VM_SERIAL = -1"))
+        Finally
+            Connect()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AServerThatIsNotThereFailsTheConnectWithTheConnectionChecklist()
         Connect()
         Dim l As New TcpListener(IPAddress.Loopback, 0)

@@ -79,6 +79,17 @@ Public Class RegistrationTests
         f.btnSave.PerformClick()
         Assert.Equal("010-2222", Scalar("SELECT EMP_TEL FROM RF_EMP_INFO_FIELD WHERE EMP_ID = @p0", id))
         Assert.Equal(2, Scalar("SELECT EMP_STATUS FROM RF_EMP_INFO_FIELD WHERE EMP_ID = @p0", id))
+        ' a number saved with its first part only comes back the same when saved again
+        SelectRow(f.fgrid장비관리자등록관리, "장비관리자명", a)
+        f.txt주민번호2.Text = ""
+        Answer(DialogResult.OK)
+        f.btnSave.PerformClick()
+        SelectRow(f.fgrid장비관리자등록관리, "장비관리자명", b)
+        SelectRow(f.fgrid장비관리자등록관리, "장비관리자명", a)
+        Assert.Equal("", f.txt주민번호2.Text)
+        Answer(DialogResult.OK)
+        f.btnSave.PerformClick()
+        Assert.Equal("800101", Scalar("SELECT EMP_PERSONAL_NUM FROM RF_EMP_INFO_FIELD WHERE EMP_ID = @p0", id))
         f.Dispose()
     End Sub
 
@@ -207,7 +218,7 @@ Public Class RegistrationTests
                               d.btnAccept.PerformClick()
                           End Sub)
         f.ts사용종료일지정.PerformClick()
-        Assert.Equal(DateSerial(y, 3, 0), Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", id))
+        Assert.Equal(DateSerial(y, 3, 0) + New TimeSpan(23, 59, 59), Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", id))
         Assert.True(f.Enabled)
         Answer(DialogResult.OK, DialogResult.OK)
         f.ts수량초기화.PerformClick()
@@ -298,7 +309,7 @@ Public Class RegistrationTests
         Answer(DialogResult.OK)
         f.btn저장.PerformClick()
         Assert.Equal("저장성공", g(ra, "처리상태"))
-        Assert.Equal(DateSerial(y, 6, 30), Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", a))
+        Assert.Equal(DateSerial(y, 6, 30) + New TimeSpan(23, 59, 59), Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", a))
         Assert.True(IsDBNull(Scalar("SELECT USER_EXPIRE_DATE FROM RF_USER_INFO WHERE USER_ID = @p0", b)))
         f.Dispose()
         Connect()

@@ -35,7 +35,7 @@ Public Class StartupTests
 
     Private Shared Function NewUser(pw As String) As String
         Dim id = "u" & Unique()
-        Scalar("INSERT INTO RF_EMP_INFO_OFFICE (EMP_NAME, EMP_TEL, LOGIN_ID, LOGIN_PASS, EMP_STATUS) VALUES (N'시험', N'', @p0, @p1, 1)", id, pw)
+        Scalar("INSERT INTO RF_EMP_INFO_OFFICE (EMP_NAME, EMP_TEL, LOGIN_ID, LOGIN_PASS, EMP_STATUS) VALUES (N'시험', N'', @p0, @p1, 1)", id, PasswordHash(pw))
         Return id
     End Function
 
@@ -132,6 +132,7 @@ Public Class StartupTests
         Assert.Equal("비밀번호가 변경되었습니다." & vbCrLf & vbCrLf & "다음 로그인부터 적용됩니다.", LastMessage())
         Assert.True(owner.Enabled)
         owner.Dispose()
+        Assert.DoesNotContain("5678", CStr(Scalar("SELECT LOGIN_PASS FROM RF_EMP_INFO_OFFICE WHERE LOGIN_ID = @p0", id)))
         Assert.False(Login(id, "1111"))
         Assert.True(Login(id, "5678"))
     End Sub
@@ -162,6 +163,25 @@ Public Class StartupTests
         Click(f, "btn비밀번호초기화")
         f.Dispose()
         Assert.Contains("초기화된 비밀번호는 1111", LastMessage())
+        Assert.DoesNotContain("1111", CStr(Scalar("SELECT LOGIN_PASS FROM RF_EMP_INFO_OFFICE WHERE LOGIN_ID = @p0", id)))
+        Assert.True(Login(id, "1111"))
+    End Sub
+
+    <Fact>
+    Public Sub ALoginIdTypedForAUserWithoutOneIsSaved()
+        Connect()
+        Dim name = "무아이디" & Unique(), id = "i" & Unique()
+        Scalar("DELETE FROM RF_EMP_INFO_OFFICE WHERE LOGIN_ID = N''")
+        Scalar("INSERT INTO RF_EMP_INFO_OFFICE (EMP_NAME, EMP_TEL, LOGIN_ID, EMP_STATUS) VALUES (@p0, N'', N'', 1)", name)
+        Dim f = Open(New fm시스템사용자등록관리)
+        Dim g = f.fgrid시스템사용자등록관리
+        g.Row = Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g(r, "EMP_NAME")) = name)
+        Assert.False(f.txt_LOGIN_ID.ReadOnly)
+        f.txt_LOGIN_ID.Text = id
+        Answer(DialogResult.OK)
+        Click(f, "btnSave")
+        f.Dispose()
+        Assert.Equal(id, Scalar("SELECT LOGIN_ID FROM RF_EMP_INFO_OFFICE WHERE EMP_NAME = @p0", name))
         Assert.True(Login(id, "1111"))
     End Sub
 
@@ -206,9 +226,9 @@ Public Class StartupTests
         f.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub LogoffStartsTheLauncherBesideTheProgram()
-        ' The launcher stand-in in a folder of its own, where "vmmanager.exe" only notes its arguments.
+    ' Runs act with the launcher stand-in in a folder of its own as REGKEY_APPPATH, where "vmmanager.exe"
+    ' only notes its arguments; returns the arguments the launcher started it with.
+    Private Shared Function Relaunched(act As Action) As String
         Dim dir = Path.Combine(Path.GetTempPath(), "launcher" & Unique()), mark = Path.Combine(dir, "started")
         Directory.CreateDirectory(dir)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SeldarioLauncher.exe"), Path.Combine(dir, "SeldarioLauncher.exe"))
@@ -217,17 +237,41 @@ Public Class StartupTests
         Dim old = REGKEY_APPPATH
         REGKEY_APPPATH = dir
         Try
-            Dim f As New fmMain
-            f.로그오프ToolStripMenuItem.PerformClick()
-            Assert.True(f.IsDisposed)
+            act()
             Dim t = Stopwatch.StartNew()
             While Not File.Exists(mark) AndAlso t.Elapsed.TotalSeconds < 30
                 Threading.Thread.Sleep(100)
             End While
-            Assert.Equal("/autorun", File.ReadAllText(mark).Trim())
+            Return File.ReadAllText(mark).Trim()
         Finally
             REGKEY_APPPATH = old
             Directory.Delete(dir, True)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub LogoffStartsTheLauncherBesideTheProgram()
+        Assert.Equal("/autorun", Relaunched(Sub()
+                                                Dim f As New fmMain
+                                                f.로그오프ToolStripMenuItem.PerformClick()
+                                                Assert.True(f.IsDisposed)
+                                            End Sub))
+    End Sub
+
+    <Fact>
+    Public Sub WithoutAConnectionTheMainWindowClosesAndTheLauncherStartsAgain()
+        Dim f As New fmMain
+        Answer()
+        Try
+            Assert.Equal("/autorun", Relaunched(Sub()
+                                                    DbConnectStatus = False : Ups_FIRST_PASS_CHANGED = False
+                                                    ' Mono's Show meets the form that its Load disposed
+                                                    Assert.Throws(Of ObjectDisposedException)(Sub() f.Show())
+                                                End Sub))
+            Assert.Equal("서버와 접속이 실패하였습니다." & vbCrLf & "통신확인 후 다시 로그인 하세요.", LastMessage())
+            Assert.True(f.IsDisposed)
+        Finally
+            Connect()
         End Try
     End Sub
 End Class

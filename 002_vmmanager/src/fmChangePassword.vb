@@ -70,7 +70,7 @@ Public Class fmChangePassword
 
         qry += "UPDATE RF_EMP_INFO_OFFICE                                     " + vbCrLf
         qry += "    SET                                                       " + vbCrLf
-        qry += "         LOGIN_PASS          = '" + Replace(txtChangePass1.Text, "'", "''") + "'  " + vbCrLf
+        qry += "         LOGIN_PASS          = '" + PasswordHash(txtChangePass1.Text) + "'  " + vbCrLf
         qry += "        ,FIRST_PASS_CHANGED  = 1                              " + vbCrLf
         qry += "WHERE                                                         " + vbCrLf
         qry += "    LOGIN_ID                  = '" + Replace(uid, "'", "''") + "'                 " + vbCrLf

@@ -155,17 +155,15 @@ quit:
                     MessageBox.Show("등록되지 않은 사용자입니다.", "로그인 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Return False
                 Case 1
-                    Dim sha256 As New Cryptography.SHA256Managed
-
                     OleRdr.Read()
-                    If Trim(CStr(OleRdr("LOGIN_PASS"))) <> USRPS Then
+                    If Trim(CStr(OleRdr("LOGIN_PASS"))) <> PasswordHash(USRPS, Split(Trim(CStr(OleRdr("LOGIN_PASS"))), ":")(0)) Then
                         txtPassword.Focus()
                         MessageBox.Show("Password 가 틀렸습니다.", "로그인 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Return False
                     End If
 
                     Uid = CStr(OleRdr("LOGIN_ID"))
-                    Ups = CStr(OleRdr("LOGIN_PASS"))
+                    Ups = USRPS
                     Unm = CStr(OleRdr("EMP_NAME"))
                     UTel = CStr(OleRdr("EMP_TEL"))
                     Ups_FIRST_PASS_CHANGED = CBool(OleRdr("FIRST_PASS_CHANGED"))

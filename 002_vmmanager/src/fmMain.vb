@@ -58,8 +58,9 @@ Partial Public Class fmMain
             MessageBox.Show("서버와 접속이 실패하였습니다." & vbCrLf & "통신확인 후 다시 로그인 하세요.", "서버접속 오류알림", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Call Shell(REGKEY_APPPATH & "\" & "SeldarioLauncher.exe", AppWinStyle.NormalFocus)
             ' When no server connection is open, the user is told to log in again, the launcher in
-            ' REGKEY_APPPATH is started through Shell, and this window is disposed.
+            ' REGKEY_APPPATH is started through Shell, and this window is disposed and loads nothing.
             Me.Dispose()
+            Exit Sub
         End If
 
 

@@ -1081,8 +1081,8 @@ Public Class fm입고전표
             If ReciveValue1 <> "" Then
                 If txtClientName.Text <> ReciveValue2 Then
                     txtClientName.Text = ReciveValue2
-                    lblClientCode.Text = ReciveValue1
                 End If
+                lblClientCode.Text = ReciveValue1
             End If
 
         Catch ex As Exception

@@ -1023,12 +1023,12 @@ readerror:
             ' A cancelled search here keeps the current manager. Unlike the Validating path, it
             ' does not clear anything.
             If ReciveValue1 <> "" Then
+                lblEmpID.Text = ReciveValue1
                 If txtEmpName.Text = ReciveValue2 Then
                     ' 인풋박스와 검색결과가 같다면 다시 검색해도 결과는 같기때문에 재검색 할 필요 없음.
                     Exit Try
                 End If
                 txtEmpName.Text = ReciveValue2
-                lblEmpID.Text = ReciveValue1
             End If
         Catch ex As Exception
 

@@ -84,7 +84,8 @@ Public Class fm카드등록관리
                 StripStatusLbl.Text = "양식파일 내려받기 실패"
             End If
         Catch ex As Exception
-
+            StripStatusLbl.Text = "양식파일 내려받기 실패"
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -297,6 +298,8 @@ Public Class fm카드등록관리
                     Catch ex2 As Exception
 
                     End Try
+                    g(i, "진행상태") = "저장실패"
+                    Exit Function
                 End Try
                 ' Repaints the grid and status label after each row.
                 Application.DoEvents()

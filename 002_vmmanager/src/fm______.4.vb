@@ -266,14 +266,14 @@ Public Class fm장비등록관리
     Private Function InputDataOK() As Boolean
         Dim bolTmp As Boolean = False
 
-        ' The checks run in order: empty, numeric, then exactly six characters. Each one stops at
+        ' The checks run in order: empty, digits only, then exactly six characters. Each one stops at
         ' the first failure and puts focus back on the code box.
         If txt장비코드.Text.Trim = "" Then
             MessageBox.Show("장비코드가 없습니다.", "입력값 체크 오류", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             txt장비코드.Focus()
             Return False
         End If
-        If Not IsNumeric(txt장비코드.Text.Trim) Then
+        If txt장비코드.Text.Trim Like "*[!0-9]*" Then
             MessageBox.Show("장비코드는 숫자 6자리입니다.", "입력값 체크 오류", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             txt장비코드.Focus()
             Return False

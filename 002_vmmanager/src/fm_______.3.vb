@@ -85,6 +85,8 @@ Public Class fm사용자등록관리
                 StripStatusLbl.Text = "양식파일 내려받기 실패"
             End If
         Catch ex As System.Exception
+            StripStatusLbl.Text = "양식파일 내려받기 실패"
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -280,6 +282,8 @@ Public Class fm사용자등록관리
                         OleRdr.Close()
                     Catch e As System.Exception
                     End Try
+                    g(row, "진행상태") = "저장실패"
+                    Exit Function
                 End Try
                 Application.DoEvents()
             Next

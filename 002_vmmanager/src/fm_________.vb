@@ -219,10 +219,11 @@ Public Class fm장비관리자등록관리
 
                 lbl장비관리자코드.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "장비관리자코드")), "", Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "장비관리자코드"))
                 txt장비관리자명.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "장비관리자명")), "", Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "장비관리자명"))
-                ' The stored number is split back into the two boxes. For example, "1234561234567"
-                ' becomes "123456" and "1234567", which matches their MaxLength of 6 and 7.
+                ' The stored number is split back into the two boxes: the first six characters and the
+                ' rest. For example, "1234561234567" becomes "123456" and "1234567", and "123456"
+                ' becomes "123456" and "".
                 txt주민번호1.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호")), "", Microsoft.VisualBasic.Left(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호"), 6))
-                txt주민번호2.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호")), "", Microsoft.VisualBasic.Right(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호"), 7))
+                txt주민번호2.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호")), "", Mid(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주민번호"), 7))
                 txt주소.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주소")), "", Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "주소"))
                 txt전화.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "전화")), "", Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "전화"))
                 txt이메일.Text = IIf(IsDBNull(Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "이메일")), "", Me.fgrid장비관리자등록관리.GetData(Me.fgrid장비관리자등록관리.RowSel(), "이메일"))

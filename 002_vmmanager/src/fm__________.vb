@@ -118,7 +118,9 @@ SKIP_CONTINUE:
             Else
                 df.dLabel_text(lblStatus, nCnt & " 건 적용 완료.. " & "*참고 : 지급종료일 적용을 해도 적용이 되니 않는 것은 카드가 지급되지 않아서 입니다. 먼저 카드 할당을 하세요.")
             End If
-        Catch
+        Catch ex As Exception
+            df.dLabel_text(lblStatus, nCnt & " 건 적용 완료, 오류에의해 적용작업 중단..")
+            MessageBox.Show(ex.Message)
         End Try
 SKIP_REMARK:
         isWorking = False
@@ -242,7 +244,9 @@ SKIP_REMARK:
             Else
                 df.dLabel_text(lblStatus, nCnt & " 건 저장 완료..")
             End If
-        Catch
+        Catch ex As Exception
+            df.dLabel_text(lblStatus, nCnt & " 건 저장 완료, 오류에의해 저장작업 중단..")
+            MessageBox.Show(ex.Message)
         End Try
         isWorking = False
         Me.pan명령패널.Enabled = True
@@ -278,8 +282,8 @@ SKIP_REMARK:
         Try
 
             sql &= "DECLARE @USER_ID            INT                                 " + vbCrLf
-            ' A DATE variable keeps only the day part of the text it is given.
-            sql &= "DECLARE @USER_EXPIRE_DATE   DATE                                " + vbCrLf
+            ' A DATETIME variable keeps the end-of-day time of the text it is given.
+            sql &= "DECLARE @USER_EXPIRE_DATE   DATETIME                            " + vbCrLf
 
             ' USER_ID is an Integer, so only digits and a sign can reach the SQL text.
             sql &= "SET  @USER_ID              =    " & USER_ID & "                 " + vbCrLf

@@ -342,14 +342,14 @@ Public Class fm사용자등록및카드할당개별
 
     ''' <summary>
     ''' USER_ID is an Integer and is inserted as is. The end date is inserted as a quoted string
-    ''' that SQL Server converts to DATE, so it must be in a format the server can parse.
+    ''' that SQL Server converts to DATETIME, so it must be in a format the server can parse.
     ''' </summary>
     Private Function MakeSql사용자지급종료일지정(USER_ID As Integer, USER_EXPIRE_DATE As String) As String
         Dim strSql As String = ""
         MakeSql사용자지급종료일지정 = ""
         Try
             strSql = strSql + "DECLARE @USER_ID            INT                                 " + vbCrLf
-            strSql = strSql + "DECLARE @USER_EXPIRE_DATE   DATE                                " + vbCrLf
+            strSql = strSql + "DECLARE @USER_EXPIRE_DATE   DATETIME                            " + vbCrLf
             strSql = strSql + "SET  @USER_ID              =    " + CStr(USER_ID) + "                 " + vbCrLf
             strSql = strSql + "Set  @USER_EXPIRE_DATE     =    " + SqlLiteral(USER_EXPIRE_DATE) + "      " + vbCrLf
             strSql = strSql + "-- 변수 선언 끝                                                 " + vbCrLf
@@ -802,6 +802,8 @@ Public Class fm사용자등록및카드할당개별
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            df.dLabel_text(lblStatus, "사용자 등록 DB작업 실패..")
         End Try
     End Sub
 
@@ -809,7 +811,7 @@ Public Class fm사용자등록및카드할당개별
     ''' <summary>
     ''' USER_SITE_INFO is built from the three parts. For example, 구분1 = 1, 구분2 = 2, 구분3 = 3 gives
     ''' '1학년2반3번'. SCOPE_IDENTITY returns the new USER_ID. There is no Try here, so a database
-    ''' exception goes to btnSave_Click, where it is swallowed without a message.
+    ''' exception goes to btnSave_Click, which shows its message.
     ''' </summary>
     Private Function dbfunc_SaveNew(SITE_ID As String, 구분1 As String, 구분2 As String, 구분3 As String, USER_NAME As String, USER_TEL As String) As Boolean
         dbfunc_SaveNew = False

@@ -398,6 +398,7 @@ Public Class fm시스템사용자등록관리
             strSql = strSql + "DECLARE @EMP_OFFICE_TEL     NVARCHAR(50)  " + vbCrLf
             strSql = strSql + "DECLARE @EMP_TEL            NVARCHAR(50)  " + vbCrLf
             strSql = strSql + "DECLARE @EMP_MAIL           NVARCHAR(100) " + vbCrLf
+            strSql = strSql + "DECLARE @LOGIN_ID           NVARCHAR(20)  " + vbCrLf
 
             strSql = strSql + "DECLARE @EMP_STATUS         INT           " + vbCrLf
 
@@ -407,6 +408,7 @@ Public Class fm시스템사용자등록관리
             strSql = strSql + "SET @EMP_OFFICE_TEL     =    '" + txt_EMP_OFFICE_TEL.Text.Trim().Replace("'", "''") + "'   " + vbCrLf
             strSql = strSql + "SET @EMP_TEL            =    '" + txt_EMP_TEL.Text.Trim().Replace("'", "''") + "'          " + vbCrLf
             strSql = strSql + "SET @EMP_MAIL           =    '" + txt_EMP_EMAIL.Text.Trim().Replace("'", "''") + "'        " + vbCrLf
+            strSql = strSql + "SET @LOGIN_ID           =    '" + txt_LOGIN_ID.Text.Trim().Replace("'", "''") + "'         " + vbCrLf
             If rb근무중.Checked Then
                 strSql = strSql + "SET @EMP_STATUS     =     1      " + vbCrLf
             ElseIf rb퇴사.Checked Then
@@ -423,6 +425,7 @@ Public Class fm시스템사용자등록관리
             strSql = strSql + "    ,EMP_OFFICE_TEL     =  @EMP_OFFICE_TEL    " + vbCrLf
             strSql = strSql + "    ,EMP_TEL            =  @EMP_TEL           " + vbCrLf
             strSql = strSql + "    ,EMP_MAIL           =  @EMP_MAIL          " + vbCrLf
+            strSql = strSql + "    ,LOGIN_ID           =  @LOGIN_ID          " + vbCrLf
             strSql = strSql + "    ,EMP_STATUS         =  @EMP_STATUS        " + vbCrLf
             strSql = strSql + "WHERE                                         " + vbCrLf
             strSql = strSql + "     EMP_ID             =  @EMP_ID            " + vbCrLf
@@ -468,7 +471,7 @@ Public Class fm시스템사용자등록관리
             strSql = strSql + "-- 변수 선언 끝                               " + vbCrLf
             strSql = strSql + "UPDATE [RF_EMP_INFO_OFFICE]                   " + vbCrLf
             strSql = strSql + "SET                                           " + vbCrLf
-            strSql = strSql + "     LOGIN_PASS  =  '1111'                    " + vbCrLf
+            strSql = strSql + "     LOGIN_PASS  =  '" + PasswordHash("1111") + "'  " + vbCrLf
             strSql = strSql + "WHERE                                         " + vbCrLf
             strSql = strSql + "     EMP_ID      =  @EMP_ID                   " + vbCrLf
             strSql = strSql + "    /* --================================================ */       " + vbCrLf

@@ -49,9 +49,9 @@ Module modDatabase
         DbDataSource = UCase(GetDbPathString)
         If DbDataSource = "HOME" Then
             DbDataSource = "LOCALHOST"
-            DbUserPassword = "<DB_PASSWORD_LOCAL>"
+            DbUserPassword = Reg_Get_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPASS_LOCAL", "<DB_PASSWORD_LOCAL>")
         Else
-            DbUserPassword = "<DB_PASSWORD>"
+            DbUserPassword = Reg_Get_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPASS", "<DB_PASSWORD>")
         End If
         DbInitialCatalog = Reg_Get_Value("SOFTWARE", REGKEY_APPNAME, "DATABASENAME", "")
         If DbInitialCatalog = "" Then
@@ -240,19 +240,19 @@ Module modDatabase
         Catch e As OleDbException
             Try
                 OleTrans.Rollback()
-                Select Case e.ErrorCode
-                    Case -2147217873
-                        Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
-                        RunQryInsert = 1
-                    Case -2147217833
-                        Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
-                        RunQryInsert = 2
-                    Case Else
-                        Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
-                        RunQryInsert = 3
-                End Select
             Catch ex As Exception
             End Try
+            Select Case e.ErrorCode
+                Case -2147217873
+                    Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
+                    RunQryInsert = 1
+                Case -2147217833
+                    Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
+                    RunQryInsert = 2
+                Case Else
+                    Call df.dListbox_add(fmMain.lstErrLog, "에러:" & e.Message)
+                    RunQryInsert = 3
+            End Select
         Catch ex As Exception
             Try
                 OleTrans.Rollback()
@@ -289,7 +289,10 @@ Module modDatabase
             OleTrans.Commit()
             RunQryDelete = 1
         Catch ex As Exception
-            OleTrans.Rollback()
+            Try
+                OleTrans.Rollback()
+            Catch ex1 As Exception
+            End Try
             Call df.dListbox_add(fmMain.lstErrLog, "삭제작업이 실패하였습니다.")
             RunQryDelete = -1
         End Try
@@ -316,7 +319,10 @@ Module modDatabase
             OleTrans.Commit()
             RunQryUpdate = 0
         Catch ex As OleDbException
-            OleTrans.Rollback()
+            Try
+                OleTrans.Rollback()
+            Catch ex1 As Exception
+            End Try
             Select Case ex.ErrorCode
                 Case -2147217833
                     RunQryUpdate = 3
@@ -325,7 +331,10 @@ Module modDatabase
             Call df.dListbox_add(fmMain.lstErrLog, "갱신작업이 실패하였습니다.")
             RunQryUpdate = -1
         Catch ex As Exception
-            OleTrans.Rollback()
+            Try
+                OleTrans.Rollback()
+            Catch ex1 As Exception
+            End Try
             Call df.dListbox_add(fmMain.lstErrLog, "갱신작업이 실패하였습니다.")
             RunQryUpdate = -1
         End Try
@@ -345,7 +354,10 @@ Module modDatabase
             OleTrans.Commit()
             RunQueryExecute = 0
         Catch ex As OleDbException
-            OleTrans.Rollback()
+            Try
+                OleTrans.Rollback()
+            Catch ex1 As Exception
+            End Try
             Select Case ex.ErrorCode
                 Case -2147217873
                     Call df.dListbox_add(fmMain.lstErrLog, ex.Message)
@@ -358,7 +370,10 @@ Module modDatabase
             Call df.dListbox_add(fmMain.lstErrLog, ex.Message)
             RunQueryExecute = -1
         Catch ex As Exception
-            OleTrans.Rollback()
+            Try
+                OleTrans.Rollback()
+            Catch ex1 As Exception
+            End Try
             Call df.dListbox_add(fmMain.lstErrLog, ex.Message)
             RunQueryExecute = -1
         End Try

@@ -8,10 +8,13 @@ Module modFuncRegistry
     Public Function Reg_Get_Value(rKey1 As String, rKey2 As String, sVal As String, dVal As String) As String
 
         Try
-            ' If either key is missing, OpenSubKey returns Nothing and the chained call throws.
+            ' If either key is missing, OpenSubKey returns Nothing and the next call throws.
             ' Control then goes to the Catch, which returns dVal without creating the key.
-            Dim RegKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(rKey1).OpenSubKey(rKey2)
+            Dim ParentKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(rKey1)
+            Dim RegKey As Microsoft.Win32.RegistryKey = ParentKey.OpenSubKey(rKey2)
             Dim ReturnX As String = RegKey.GetValue(sVal, Nothing)
+            RegKey.Close()
+            ParentKey.Close()
             If IsNothing(ReturnX) Then
                 Reg_Set_Value(rKey1, rKey2, sVal, dVal)
                 Return Registry.CurrentUser.GetValue(rKey1 & "\" & rKey2 & "\" & sVal, dVal)
@@ -35,9 +38,14 @@ Module modFuncRegistry
             Dim RegKey As Microsoft.Win32.RegistryKey
             ' CreateSubKey opens existing keys and creates missing ones, so this works on a first
             ' run.
-            RegKey = Registry.CurrentUser.CreateSubKey(rKey1).CreateSubKey(rKey2)
-            RegKey.SetValue(sVal, dVal)
-            RegKey.Close()
+            Dim ParentKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.CreateSubKey(rKey1)
+            RegKey = ParentKey.CreateSubKey(rKey2)
+            ParentKey.Close()
+            Try
+                RegKey.SetValue(sVal, dVal)
+            Finally
+                RegKey.Close()
+            End Try
         Catch ex As Exception
             df.dListbox_add(fmMain.lstErrLog, "레지스트리 오류 / 사용함수:Reg_Set_Value")
         End Try

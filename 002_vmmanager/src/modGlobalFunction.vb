@@ -479,9 +479,7 @@ Module modGlobalFunction
                     Temp = Temp + grd(i, ColIndex)
                 Catch ex As Exception
                     System.Windows.Forms.MessageBox.Show("-------------------" & vbCrLf & "    오류 발생     " & vbCrLf & "-------------------" & vbCrLf & "발생함수 : CalcCol" & vbCrLf & "---------------------------------" & vbCrLf & ex.Message)
-                    ' A failing cell resets the running sum to 0 and the loop goes on. In that
-                    ' case the result only covers rows after the last failure.
-                    Temp = 0
+                    ' A failing cell adds nothing; the running sum is kept and the loop goes on.
                 End Try
             Next
             Ref = Temp

@@ -31,4 +31,19 @@ Module modPublicFunc
 
     End Function
 
+    ''' <summary>
+    ''' The value kept in LOGIN_PASS: a 16-character salt, ":", then the SHA-256 of salt and password
+    ''' in upper-case hex. A stored value is checked by hashing the typed password with its salt.
+    ''' </summary>
+    Public Function PasswordHash(ByVal pass As String, Optional ByVal salt As String = Nothing) As String
+        If salt Is Nothing Then
+            Dim b(7) As Byte
+            Security.Cryptography.RandomNumberGenerator.Create().GetBytes(b)
+            salt = BitConverter.ToString(b).Replace("-", "")
+        End If
+        Using sha256 As New Security.Cryptography.SHA256Managed
+            Return salt & ":" & BitConverter.ToString(sha256.ComputeHash(Text.Encoding.UTF8.GetBytes(salt & pass))).Replace("-", "")
+        End Using
+    End Function
+
 End Module

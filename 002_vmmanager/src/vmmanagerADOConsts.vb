@@ -15,11 +15,11 @@ Partial Public Class vmmanagerADO
     Public Const adAsyncFetch = &H20
     Public Const adAsyncFetchNonBlocking = &H40
     Public Const adBoolean = 11
-    Public Const adBSTR = &H0080
+    Public Const adBSTR = 8
     Public Const adExecuteNoRecords = &H80
     Public Const adBigInt = 20
     Public Const adBinary = 128
-    Public Const adByRef = &H2000
+    Public Const adByRef = &H4000
     Public Const adChar = 129
     Public Const adCmdText = 1
     Public Const adCmdTable = 2
