@@ -54,7 +54,9 @@ Public Class DatabaseTests
         l.Stop()
         Try
             Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPORT", CStr(port))
+            Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "DATABASEPASS", "pw" & Tag)
             Assert.False(funcDataBaseConnect())
+            Assert.Equal("pw" & Tag, SqlConnectString.Password)
             Assert.Contains("접속시도 시간초과 오류입니다.", Global.vmmanager.My.MyProject.Forms.fmMain.lstErrLog.Items.Cast(Of String))
         Finally
             Connect()

@@ -146,8 +146,8 @@ Public Class RegistrationTests
     <Fact>
     Public Sub UserIsAddedWithASiteAndUpdated()
         Connect()
-        Dim s = "현장" & Tag(), u = "사용자" & Tag()
-        Scalar("INSERT INTO RF_SITE_INFO (SITE_NAME) VALUES (@p0)", s)
+        Dim s = "현장" & Tag(), u = "사용자" & Tag(), s2 = "현장" & Tag()
+        Scalar("INSERT INTO RF_SITE_INFO (SITE_NAME) VALUES (@p0), (@p1)", s, s2)
         Dim f = Open(New fm사용자등록및카드할당개별)
         f.btnNew.PerformClick()
         f.txt사용자명.Text = u : f.txt학년.Text = "1" : f.txt반.Text = "2" : f.txt번호.Text = "3" : f.txt전화.Text = "010-3333"
@@ -162,9 +162,15 @@ Public Class RegistrationTests
         Assert.NotNull(id)
         Assert.Equal(CStr(id), f.txt사용자ID.Text)
         f.txt전화.Text = "010-4444"
+        OnForm(Of fm현장검색)(Sub(d)
+                              SelectRow(d.fgrid현장검색, "현장명", s2)
+                              d.btnSelect.PerformClick()
+                          End Sub)
+        UserClick(f.lblFind현장)
         Answer(DialogResult.OK, DialogResult.OK)
         f.btnSave.PerformClick()
         Assert.Equal("010-4444", Scalar("SELECT USER_TEL FROM RF_USER_INFO WHERE USER_ID = @p0", id))
+        Assert.Equal(s2, Scalar("SELECT SITE_NAME FROM RF_USER_INFO U JOIN RF_SITE_INFO S ON U.SITE_ID = S.SITE_ID WHERE USER_ID = @p0", id))
         f.Dispose()
     End Sub
 

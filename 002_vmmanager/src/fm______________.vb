@@ -894,6 +894,7 @@ Public Class fm사용자등록및카드할당개별
         strSql = strSql + "UPDATE  [RF_USER_INFO]                             " + vbCrLf
         strSql = strSql + "     SET                                           " + vbCrLf
         strSql = strSql + "         [USER_SITE_INFO]      =  @USER_SITE_INFO  " + vbCrLf
+        strSql = strSql + "        ,[SITE_ID]             =  @SITE_ID         " + vbCrLf
         strSql = strSql + "        ,[구분1]               =  @구분1           " + vbCrLf
         strSql = strSql + "        ,[구분2]               =  @구분2           " + vbCrLf
         strSql = strSql + "        ,[구분3]               =  @구분3           " + vbCrLf
