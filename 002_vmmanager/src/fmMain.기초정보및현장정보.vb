@@ -18,8 +18,7 @@ Partial Public Class fmMain
         Try
             ' Only a result of 1 reads the row. On -1, any other result or an exception, ret stays
             ' False, so the check reports items as present.
-            Dim retRecordCount = modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
-            If retRecordCount = 1 Then
+            If modDatabase.RunQrySelect(sql, modDatabase.OleRdr) = 1 Then
                 modDatabase.OleRdr.Read()
 
                 If modDatabase.OleRdr("품목수") = 0 Then
@@ -50,8 +49,7 @@ Partial Public Class fmMain
 
 
         Try
-            Dim retRecordCount = modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
-            If retRecordCount = 1 Then
+            If modDatabase.RunQrySelect(sql, modDatabase.OleRdr) = 1 Then
                 modDatabase.OleRdr.Read()
 
                 If modDatabase.OleRdr("기초설정") = 0 Then
@@ -81,8 +79,7 @@ Partial Public Class fmMain
         sql += "FROM   품목재고                                         " & vbCrLf
 
         Try
-            Dim retRecordCount = modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
-            If retRecordCount = 1 Then
+            If modDatabase.RunQrySelect(sql, modDatabase.OleRdr) = 1 Then
                 modDatabase.OleRdr.Read()
 
                 If modDatabase.OleRdr("기초재고") = 0 Then
@@ -111,11 +108,9 @@ Partial Public Class fmMain
 
 
         Try
-            Dim selItem As Control = dt종합정보.SelectedTab
-
             ' Tab pages are named "dtp" plus the case label. Replace strips every "dtp" in the
             ' name.
-            Dim choice As String = Replace(selItem.Name, "dtp", "")
+            Dim choice As String = Replace(dt종합정보.SelectedTab.Name, "dtp", "")
 
 
 
@@ -249,9 +244,7 @@ Partial Public Class fmMain
             sql += "    ,S.[SITE_MEMO]                                         " & vbCrLf
 
             Try
-                Dim retRecordCount = modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
-
-                Select Case retRecordCount
+                Select Case modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
                     Case -1
                         MessageBox.Show("현장정보 검색이 실패하였습니다.", "검색 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     ' An empty result shows no message. The grid keeps only the header row from
@@ -481,9 +474,7 @@ Partial Public Class fmMain
 
 
             Try
-                Dim retRecordCount = modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
-
-                Select Case retRecordCount
+                Select Case modDatabase.RunQrySelect(sql, modDatabase.OleRdr)
                     Case -1
                         ' -1 is the failure result of RunQrySelect, 0 means no rows, and 1 means
                         ' rows are ready to read.
