@@ -52,8 +52,7 @@ Public Class fm매입처등록관리
         strSelect += "    [매입처] AS 매입                             " & vbCrLf
 
         Try
-            Dim intRetCode As Integer = RunQrySelect(strSelect, OleRdr)
-            Select Case intRetCode
+            Select Case RunQrySelect(strSelect, OleRdr)
                 Case 1
                     Do Until OleRdr.Read = False
                         dt매입처등록관리.Rows.Add(New Object() {OleRdr("매입처코드"), _
