@@ -328,17 +328,17 @@ Public Class fm기초재고등록관리
     End Sub
 
     ''' <summary>
-    ''' Puts the loaded values back into the after columns and clears the change flag for row v.
+    ''' Puts the loaded values back into the after columns and clears the change flag for the row at rowIndex.
     ''' </summary>
-    Private Sub RestoreRow(v As Integer)
-        Me.fgrid기초재고등록관리(v, "수정재고_사무실") = Me.fgrid기초재고등록관리(v, "시작재고_사무실")
-        Me.fgrid기초재고등록관리(v, "수정재고_직원") = Me.fgrid기초재고등록관리(v, "시작재고_직원")
-        Me.fgrid기초재고등록관리(v, "CHK") = False
+    Private Sub RestoreRow(rowIndex As Integer)
+        Me.fgrid기초재고등록관리(rowIndex, "수정재고_사무실") = Me.fgrid기초재고등록관리(rowIndex, "시작재고_사무실")
+        Me.fgrid기초재고등록관리(rowIndex, "수정재고_직원") = Me.fgrid기초재고등록관리(rowIndex, "시작재고_직원")
+        Me.fgrid기초재고등록관리(rowIndex, "CHK") = False
     End Sub
-    Private Sub ApplyRow(v As Integer)
-        Me.fgrid기초재고등록관리(v, "시작재고_사무실") = Me.fgrid기초재고등록관리(v, "수정재고_사무실")
-        Me.fgrid기초재고등록관리(v, "시작재고_직원") = Me.fgrid기초재고등록관리(v, "수정재고_직원")
-        Me.fgrid기초재고등록관리(v, "CHK") = False
+    Private Sub ApplyRow(rowIndex As Integer)
+        Me.fgrid기초재고등록관리(rowIndex, "시작재고_사무실") = Me.fgrid기초재고등록관리(rowIndex, "수정재고_사무실")
+        Me.fgrid기초재고등록관리(rowIndex, "시작재고_직원") = Me.fgrid기초재고등록관리(rowIndex, "수정재고_직원")
+        Me.fgrid기초재고등록관리(rowIndex, "CHK") = False
     End Sub
 
     Private Sub fGrid_OwnerDrawCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs) Handles fgrid기초재고등록관리.OwnerDrawCell
