@@ -170,7 +170,7 @@ quit:
 
                     ULoginDateTime = DateTime.Now()
 
-                    Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "LAST_USERID", Uid.ToString())
+                    Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "LAST_USERID", Uid)
                     If chkKeepLastUserID.Checked = True Then
                         Reg_Set_Value("SOFTWARE", REGKEY_APPNAME, "LAST_USERID_KEEP", "True")
                     Else
