@@ -46,26 +46,26 @@ Public Class fm설정
         '-----------------------------서버에서 해당 프로그램 설정 값을 불러온다---------------------------------
         '-------------------------------------------------------------------------------------------------------
 
-        Dim idxA As Integer = 0
-        Dim strA As String = ""
+        Dim idxResult As Integer = 0
+        Dim strQry As String = ""
 
-        strA += "SELECT                                            " & vbCrLf
-        strA += "     [SW_USING_SITE_NAME]                         " & vbCrLf
-        strA += "    ,[INIT_TYPE]                                  " & vbCrLf
-        strA += "    ,[INIT_GDS_CNT]                               " & vbCrLf
-        strA += "    ,[AUTO_INIT_GDS]                              " & vbCrLf
-        strA += "    ,[AUTO_CARRIED]                               " & vbCrLf
-        strA += "    ,[VM_LIVE_INIT_TIME]                          " & vbCrLf
-        strA += "FROM                                              " & vbCrLf
-        strA += "     [RF_PROGRAM_INFO]                            " & vbCrLf
+        strQry += "SELECT                                            " & vbCrLf
+        strQry += "     [SW_USING_SITE_NAME]                         " & vbCrLf
+        strQry += "    ,[INIT_TYPE]                                  " & vbCrLf
+        strQry += "    ,[INIT_GDS_CNT]                               " & vbCrLf
+        strQry += "    ,[AUTO_INIT_GDS]                              " & vbCrLf
+        strQry += "    ,[AUTO_CARRIED]                               " & vbCrLf
+        strQry += "    ,[VM_LIVE_INIT_TIME]                          " & vbCrLf
+        strQry += "FROM                                              " & vbCrLf
+        strQry += "     [RF_PROGRAM_INFO]                            " & vbCrLf
 
         Try
 
-            idxA = RunQrySelect(strA, OleRdr)
+            idxResult = RunQrySelect(strQry, OleRdr)
 
             ' Only a result of 1 is taken as the settings row. Any other result leaves the flag at
             ' "0".
-            If idxA = 1 Then
+            If idxResult = 1 Then
 
                 '정상적으로 하나의 설정 값을 읽었다.
 
