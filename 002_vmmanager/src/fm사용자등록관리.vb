@@ -123,8 +123,7 @@ Public Class fm사용자등록관리
 
 
         Dim styleText As New C1.C1Excel.XLStyle(xlBook)
-        Dim formatString As String = "@"
-        styleText.Format = C1.C1Excel.XLStyle.FormatDotNetToXL(formatString)
+        styleText.Format = C1.C1Excel.XLStyle.FormatDotNetToXL("@")
 
         styleText.AlignHorz = C1.C1Excel.XLAlignHorzEnum.Center
         styleText.AlignVert = C1.C1Excel.XLAlignVertEnum.Center

@@ -133,9 +133,7 @@ Public Class fm설정
             Exit Sub
         End If
 
-        Dim OkSave As Boolean = SaveSite(EnumSaveType.TypeNewSave)
-
-        If OkSave = True Then
+        If SaveSite(EnumSaveType.TypeNewSave) = True Then
             MessageBox.Show("설정 저장이 성공 하였습니다.", "저장 성공", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("설정 저장이 실패 하였습니다.", "저장 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -50,11 +50,9 @@ Public Class fm카드등록관리
 
 
     Private Sub btnLoadXls_Click(sender As Object, e As EventArgs) Handles btnLoadXls.Click
-        Dim LoadOK As Boolean
         InitGrid카드파일(True)
         ' The sheet name must match the one CreateExcelSheet creates.
-        LoadOK = LoadXls(fgrid카드파일, "카드등록")
-        If (LoadOK = True) Then
+        If (LoadXls(fgrid카드파일, "카드등록") = True) Then
             StripStatusLbl.Text = "읽기 성공"
             ' Reapplies the column names and headers over the loaded rows without clearing them.
             ' Validation and insert look columns up by these names.
