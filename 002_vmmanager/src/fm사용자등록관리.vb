@@ -182,7 +182,7 @@ Public Class fm사용자등록관리
         btnLoadXls.Enabled = False
         btn등록시작.Enabled = False
 
-        If Not dbfunc_RegCard(fgrid사용자등록관리) Then
+        If Not dbfunc_RegUser(fgrid사용자등록관리) Then
             StripStatusLbl.Text = "사용자등록 DB작업 실패.."
         Else
             StripStatusLbl.Text = "사용자등록 DB작업 성공.."
@@ -198,8 +198,8 @@ Public Class fm사용자등록관리
         Return Replace(Convert.ToString(value), "'", "''")
     End Function
 
-    Private Function dbfunc_RegCard(ByRef g As C1FlexGrid) As Boolean
-        dbfunc_RegCard = False
+    Private Function dbfunc_RegUser(ByRef g As C1FlexGrid) As Boolean
+        dbfunc_RegUser = False
 
         Try
             Dim sql As String
@@ -286,7 +286,7 @@ Public Class fm사용자등록관리
                 End Try
                 Application.DoEvents()
             Next
-            dbfunc_RegCard = True
+            dbfunc_RegUser = True
             Exit Function
         Catch ex As System.Exception
             StripStatusLbl.Text = "카드사용자 등록 INSERT를 하였으나 에러발생"
