@@ -3,7 +3,7 @@ Public Class fmAbout
     ''' <summary>
     ''' Clicking the picture also closes the form.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnExit.Click, PictureBox1.Click
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click, PictureBox1.Click
         Me.DialogResult = DialogResult.Cancel
         Me.Dispose()
 
