@@ -46,26 +46,26 @@ Public Class fm설정
         '-----------------------------서버에서 해당 프로그램 설정 값을 불러온다---------------------------------
         '-------------------------------------------------------------------------------------------------------
 
-        Dim idxA As Integer = 0
-        Dim strA As String = ""
+        Dim idxResult As Integer = 0
+        Dim strQry As String = ""
 
-        strA += "SELECT                                            " & vbCrLf
-        strA += "     [SW_USING_SITE_NAME]                         " & vbCrLf
-        strA += "    ,[INIT_TYPE]                                  " & vbCrLf
-        strA += "    ,[INIT_GDS_CNT]                               " & vbCrLf
-        strA += "    ,[AUTO_INIT_GDS]                              " & vbCrLf
-        strA += "    ,[AUTO_CARRIED]                               " & vbCrLf
-        strA += "    ,[VM_LIVE_INIT_TIME]                          " & vbCrLf
-        strA += "FROM                                              " & vbCrLf
-        strA += "     [RF_PROGRAM_INFO]                            " & vbCrLf
+        strQry += "SELECT                                            " & vbCrLf
+        strQry += "     [SW_USING_SITE_NAME]                         " & vbCrLf
+        strQry += "    ,[INIT_TYPE]                                  " & vbCrLf
+        strQry += "    ,[INIT_GDS_CNT]                               " & vbCrLf
+        strQry += "    ,[AUTO_INIT_GDS]                              " & vbCrLf
+        strQry += "    ,[AUTO_CARRIED]                               " & vbCrLf
+        strQry += "    ,[VM_LIVE_INIT_TIME]                          " & vbCrLf
+        strQry += "FROM                                              " & vbCrLf
+        strQry += "     [RF_PROGRAM_INFO]                            " & vbCrLf
 
         Try
 
-            idxA = RunQrySelect(strA, OleRdr)
+            idxResult = RunQrySelect(strQry, OleRdr)
 
             ' Only a result of 1 is taken as the settings row. Any other result leaves the flag at
             ' "0".
-            If idxA = 1 Then
+            If idxResult = 1 Then
 
                 '정상적으로 하나의 설정 값을 읽었다.
 
@@ -133,9 +133,7 @@ Public Class fm설정
             Exit Sub
         End If
 
-        Dim OkSave As Boolean = SaveSite(EnumSaveType.TypeNewSave)
-
-        If OkSave = True Then
+        If SaveSite(EnumSaveType.TypeNewSave) = True Then
             MessageBox.Show("설정 저장이 성공 하였습니다.", "저장 성공", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("설정 저장이 실패 하였습니다.", "저장 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
