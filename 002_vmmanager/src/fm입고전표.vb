@@ -307,7 +307,7 @@ Public Class fm입고전표
     End Sub
 
     Private Sub txtClientName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientName.Enter, txtSlipMemo1.Enter
-        StartEditValue = CType(sender, System.Windows.Forms.TextBox).Text.ToString
+        StartEditValue = CType(sender, System.Windows.Forms.TextBox).Text
     End Sub
     Private Sub fGrid_StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fGrid.StartEdit
         StartEditValue = Convert.ToString(fGrid(e.Row, e.Col))
@@ -316,7 +316,7 @@ Public Class fm입고전표
     Private Sub txtClientName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtClientName.Validating, txtSlipMemo1.Validating
         Dim objName As String = ""
 
-        objName = CType(sender, System.Windows.Forms.Control).Name.ToString()
+        objName = CType(sender, System.Windows.Forms.Control).Name
 
         If objName = "txtClientName" Then
 
@@ -634,7 +634,7 @@ Public Class fm입고전표
         Try
             ' The date is passed as yyyy-MM-dd, the same text MakeSqlNew stores in 입고일, so the
             ' equality in LoadDayList matches.
-            LoadDayList(Format(Me.dtSlipDate.Value, "yyyy-MM-dd").ToString)
+            LoadDayList(Format(Me.dtSlipDate.Value, "yyyy-MM-dd"))
             fGridDayList.AutoResize = True
             fGridDayList.AutoSizeCols()
             If fGridDayList.Rows.Count > 1 Then
