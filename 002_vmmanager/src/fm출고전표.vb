@@ -285,7 +285,7 @@ Public Class fm출고전표
     End Sub
     Private Sub txtClientName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txtSlipMemo1.Enter, txtEmpName.Enter
-        StartEditValue = CType(sender, TextBox).Text.ToString()
+        StartEditValue = CType(sender, TextBox).Text
 
     End Sub
     Private Sub fGrid_StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fGrid.StartEdit
@@ -294,7 +294,7 @@ Public Class fm출고전표
     Private Sub txtClientName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles txtSlipMemo1.Validating, txtEmpName.Validating
         Dim ThisTextBoxName As String
-        ThisTextBoxName = CType(sender, Control).Name.ToString
+        ThisTextBoxName = CType(sender, Control).Name
         Select Case ThisTextBoxName
             Case "txtEmpName"
                 ' Unchanged text means no lookup. This keeps the dialog from reopening every time
@@ -608,7 +608,7 @@ Public Class fm출고전표
 
     Private Sub ReloadDailyLIst()
         Try
-            LoadDayList(Format(dtSlipDate.Value, "yyyy-MM-dd").ToString)
+            LoadDayList(Format(dtSlipDate.Value, "yyyy-MM-dd"))
             fGridDayList.AutoResize = True
             fGridDayList.AutoSizeCols()
             If fGridDayList.Rows.Count > 1 Then
@@ -632,7 +632,7 @@ Public Class fm출고전표
         SlipInit()
         Try
             ReloadSlipHeader(RowNum)
-            ReloadSlipDetail(CType(fGridDayList.Item(RowNum, "전표번호"), String))
+            ReloadSlipDetail(fGridDayList.Item(RowNum, "전표번호"))
         Catch ex As Exception
         End Try
     End Sub
@@ -998,7 +998,7 @@ readerror:
     End Sub
 
     Private Sub gbDayList_DoubleClick(sender As Object, e As EventArgs) Handles gbDayList.DoubleClick
-        If Not CBool(DayListHeightIsBig) Then
+        If Not DayListHeightIsBig Then
             ' The list grows to 70% of the form height. For example, a 680-pixel form gives 476.
             gbDayList.Height = Me.Height * 0.7
             DayListHeightIsBig = True
