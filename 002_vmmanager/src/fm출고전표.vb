@@ -18,7 +18,6 @@ Public Class fm출고전표
     Function InputDataOK() As Boolean
         Dim OK As Boolean = False
         Dim ProductExists As Boolean = False
-        Dim ErrorOccured As Boolean = False
         Dim Rowi As Integer
         ' Trims in place so the SQL builders read the same values that were checked here.
         lblEmpID.Text = Trim(lblEmpID.Text)
