@@ -2,7 +2,7 @@ Module modFindGds
     Public Sub mFindGdsValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs, ByRef vGrid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal StartEditValue As String, ByVal vClientCode As String)
         Dim vItemName As String = ""
         Dim Strings() As String
-        Dim StringsLength As Integer
+        Dim LastWordIndex As Integer
         Dim NextItem As String = ""
 
         ' Whitespace-only input below row 1 repeats the row above, whose name becomes NextItem; at
@@ -33,9 +33,9 @@ Module modFindGds
             Strings = Split(NextItem, " ")
             ' UBound is word count minus one; repeated or leading spaces yield empty words that
             ' still count.
-            StringsLength = UBound(Strings)     '배열의 깊이 0~2 = 단어1개~3개
+            LastWordIndex = UBound(Strings)     '배열의 깊이 0~2 = 단어1개~3개
             ' E.g. "ABCDE" gives "ABC", and "ABCD" gives "AB".
-            If StringsLength = 0 Or StringsLength = 1 Then   '입력한 문자가 1~2개 단어일 경우
+            If LastWordIndex = 0 Or LastWordIndex = 1 Then   '입력한 문자가 1~2개 단어일 경우
                 If Len(Strings(0)) < 3 Then    '첫번째 단어길이 2자 이하면
                     SendValue1 = Strings(0)    '첫번째 단어만 검색
                 ElseIf Len(Strings(0)) < 5 Then   '첫번째 단어길이 3~4자면
@@ -43,14 +43,14 @@ Module modFindGds
                 ElseIf Len(Strings(0)) >= 5 Then  '첫번째 단어 길이 5자 이상이면
                     SendValue1 = Left(Strings(0), 3)  '첫번째 단어 앞에서3자만 검색
                 End If
-            ElseIf StringsLength = 2 Then   '입력한 문자가 3개 단어일 경우
+            ElseIf LastWordIndex = 2 Then   '입력한 문자가 3개 단어일 경우
                 SendValue1 = Strings(0)
                 If Len(Strings(1)) < 3 Then    '2번째 단어 길이 2자 이하면
                     SendValue1 = SendValue1 & " " & Strings(1)    '첫번째 2번째 단어 다검색
                 ElseIf Len(Strings(1)) >= 3 Then   '2번째 단어 길이 3자 이상이면
                     SendValue1 = SendValue1 & " " & Left(Strings(1), 1)  '첫번째 단어 다 , 2번째 단어 앞에서1자만 검색
                 End If
-            ElseIf StringsLength > 2 Then   '입력한 문자가 4개 이상 단어일 경우
+            ElseIf LastWordIndex > 2 Then   '입력한 문자가 4개 이상 단어일 경우
                 SendValue1 = Strings(0)
                 SendValue1 = SendValue1 & " " & Strings(1)
                 If Len(Strings(2)) < 3 Then    '3번째 단어 길이 2자 이하면
