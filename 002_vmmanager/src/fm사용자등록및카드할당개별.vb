@@ -592,10 +592,8 @@ Public Class fm사용자등록및카드할당개별
     ''' being loaded or refilled. The Click handler covers the first selection.
     ''' </summary>
     Private Sub fgrid사용자등록및카드할당개별작업_AfterRowColChange(sender As Object, e As C1.Win.C1FlexGrid.RangeEventArgs) Handles fgrid사용자등록및카드할당개별작업.AfterRowColChange
-        Dim oldRng As CellRange = e.OldRange
-        If oldRng.IsValid Then
-            Dim rng As CellRange = e.NewRange
-            If rng.IsValid Then
+        If e.OldRange.IsValid Then
+            If e.NewRange.IsValid Then
                 Call FillDataBox()
 
             End If
