@@ -264,8 +264,6 @@ Public Class fm장비등록관리
     End Sub
 
     Private Function InputDataOK() As Boolean
-        Dim bolTmp As Boolean = False
-
         ' The checks run in order: empty, digits only, then exactly six characters. Each one stops at
         ' the first failure and puts focus back on the code box.
         If txt장비코드.Text.Trim = "" Then
