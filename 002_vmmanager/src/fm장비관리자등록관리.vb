@@ -301,7 +301,7 @@ Public Class fm장비관리자등록관리
 
         '전체적으로 INSERT / UPDATE를 공통 체크하여 처리
         If lbl장비관리자코드.Text.Trim <> "" Then
-            If SaveSite(EnumSaveType.TypeUpdateSave) Then
+            If Save장비관리자(EnumSaveType.TypeUpdateSave) Then
                 LastSaveName = txt장비관리자명.Text.Trim
                 ' The reload selects row 1, and the clear that follows leaves the fields empty for
                 ' the next entry.
@@ -309,7 +309,7 @@ Public Class fm장비관리자등록관리
                 InputDataClear()
             End If
         Else
-            If SaveSite(EnumSaveType.TypeNewSave) Then
+            If Save장비관리자(EnumSaveType.TypeNewSave) Then
                 LastSaveName = txt장비관리자명.Text.Trim
                 Load장비관리자등록관리()
                 InputDataClear()
@@ -325,7 +325,7 @@ Public Class fm장비관리자등록관리
     ''' Returns True only when the query runner returns 0. A cancelled confirmation returns False,
     ''' and the caller then neither reloads nor clears.
     ''' </summary>
-    Private Function SaveSite(st As EnumSaveType) As Boolean
+    Private Function Save장비관리자(st As EnumSaveType) As Boolean
 
         Dim strSql As String = ""
         Dim SaveOK As Boolean = False

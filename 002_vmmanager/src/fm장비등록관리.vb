@@ -325,7 +325,7 @@ Public Class fm장비등록관리
             ' None means the code is unchanged and OK means the user confirmed the rename; Cancel,
             ' or closing the prompt, returns without saving.
             If (dr = DialogResult.OK) OrElse (dr = DialogResult.None) Then
-                If SaveSite(modPublicEnum.EnumSaveType.TypeUpdateSave) Then
+                If Save장비(modPublicEnum.EnumSaveType.TypeUpdateSave) Then
                     ' The grid is reloaded first so the saved values appear, then the input boxes
                     ' are reset for the next entry.
                     Call Load장비등록관리()
@@ -339,7 +339,7 @@ Public Class fm장비등록관리
             End If
         Else
             '새로운 장비등록이면
-            If SaveSite(modPublicEnum.EnumSaveType.TypeNewSave) Then
+            If Save장비(modPublicEnum.EnumSaveType.TypeNewSave) Then
                 ' Same sequence as the update path: reload the grid, then clear the input boxes.
                 Call Load장비등록관리()
                 Call InputDataClear()
@@ -350,7 +350,7 @@ Public Class fm장비등록관리
         End If
     End Sub
 
-    Private Function SaveSite(ByVal st As EnumSaveType) As Boolean
+    Private Function Save장비(ByVal st As EnumSaveType) As Boolean
         Dim bolTmp As Boolean = False
         Dim strVQuery As String = ""
 
