@@ -81,7 +81,7 @@ Public Class fm장비관리자등록관리
                 Case 1
                     Do While OleRdr.Read()
                         ' The value order must follow the tbl column order declared above.
-                        tbl.Rows.Add(New [Object]() {OleRdr("장비관리자코드") _
+                        tbl.Rows.Add(New Object() {OleRdr("장비관리자코드") _
                                 , OleRdr("장비관리자명") _
                                 , OleRdr("주민번호") _
                                 , OleRdr("주소") _
