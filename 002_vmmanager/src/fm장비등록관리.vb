@@ -264,8 +264,6 @@ Public Class fm장비등록관리
     End Sub
 
     Private Function InputDataOK() As Boolean
-        Dim bolTmp As Boolean = False
-
         ' The checks run in order: empty, digits only, then exactly six characters. Each one stops at
         ' the first failure and puts focus back on the code box.
         If txt장비코드.Text.Trim = "" Then
@@ -327,7 +325,7 @@ Public Class fm장비등록관리
             ' None means the code is unchanged and OK means the user confirmed the rename; Cancel,
             ' or closing the prompt, returns without saving.
             If (dr = DialogResult.OK) OrElse (dr = DialogResult.None) Then
-                If SaveSite(modPublicEnum.EnumSaveType.TypeUpdateSave) Then
+                If Save장비(modPublicEnum.EnumSaveType.TypeUpdateSave) Then
                     ' The grid is reloaded first so the saved values appear, then the input boxes
                     ' are reset for the next entry.
                     Call Load장비등록관리()
@@ -341,7 +339,7 @@ Public Class fm장비등록관리
             End If
         Else
             '새로운 장비등록이면
-            If SaveSite(modPublicEnum.EnumSaveType.TypeNewSave) Then
+            If Save장비(modPublicEnum.EnumSaveType.TypeNewSave) Then
                 ' Same sequence as the update path: reload the grid, then clear the input boxes.
                 Call Load장비등록관리()
                 Call InputDataClear()
@@ -352,7 +350,7 @@ Public Class fm장비등록관리
         End If
     End Sub
 
-    Private Function SaveSite(ByVal st As EnumSaveType) As Boolean
+    Private Function Save장비(ByVal st As EnumSaveType) As Boolean
         Dim bolTmp As Boolean = False
         Dim strVQuery As String = ""
 
