@@ -207,20 +207,20 @@ Public Class fm매입처등록관리
 
         If Not txt매입처코드.Text.Trim() = "" Then
             ' 업데이트 인 경우
-            If SaveSite(EnumSaveType.TypeUpdateSave) = True Then
+            If Save매입처(EnumSaveType.TypeUpdateSave) = True Then
                 Call Load매입처등록관리()
                 Call ClearAllTextbox(Me)
             End If
         Else
             ' 신규저장 경우
-            If SaveSite(EnumSaveType.TypeNewSave) = True Then
+            If Save매입처(EnumSaveType.TypeNewSave) = True Then
                 Call Load매입처등록관리()
                 Call ClearAllTextbox(Me)
             End If
         End If
     End Sub
 
-    Private Function SaveSite(ByVal st As EnumSaveType) As Boolean
+    Private Function Save매입처(ByVal st As EnumSaveType) As Boolean
         Dim RetValue As Boolean = False
         Dim strQuery As String = ""
 

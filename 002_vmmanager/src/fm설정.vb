@@ -133,7 +133,7 @@ Public Class fm설정
             Exit Sub
         End If
 
-        If SaveSite(EnumSaveType.TypeNewSave) = True Then
+        If Save설정(EnumSaveType.TypeNewSave) = True Then
             MessageBox.Show("설정 저장이 성공 하였습니다.", "저장 성공", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             MessageBox.Show("설정 저장이 실패 하였습니다.", "저장 실패", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -141,7 +141,7 @@ Public Class fm설정
 
     End Sub
 
-    Private Function SaveSite(ByVal st As EnumSaveType) As Boolean
+    Private Function Save설정(ByVal st As EnumSaveType) As Boolean
 
         Dim OK As Boolean = False
         Dim strQry As String = ""

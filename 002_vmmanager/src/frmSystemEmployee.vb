@@ -261,19 +261,19 @@ Public Class fm시스템사용자등록관리
         End If
 
         If lbl_EMP_ID.Text.Trim() <> "" Then
-            If SaveSite(EnumSaveType.TypeUpdateSave) = True Then
+            If Save시스템사용자(EnumSaveType.TypeUpdateSave) = True Then
                 Load시스템사용자등록관리()
                 InputDataClear()
             End If
         Else
-            If SaveSite(EnumSaveType.TypeNewSave) = True Then
+            If Save시스템사용자(EnumSaveType.TypeNewSave) = True Then
                 Load시스템사용자등록관리()
                 InputDataClear()
             End If
         End If
     End Sub
 
-    Private Function SaveSite(st As modPublicEnum.EnumSaveType) As Boolean
+    Private Function Save시스템사용자(st As modPublicEnum.EnumSaveType) As Boolean
         Dim ret As Boolean = False
         Dim strSql As String = ""
 
