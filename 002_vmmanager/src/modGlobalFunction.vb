@@ -40,9 +40,9 @@ Module modGlobalFunction
     Public Sub GlobalSubTotalCalc(ByRef grdResult As C1.Win.C1FlexGrid.C1FlexGrid, TotPosAbove As Boolean)
         ' Position 0 places the total above the data and 1 places it below.
         If TotPosAbove Then
-            grdResult.SubtotalPosition = 0
+            grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.AboveData
         Else
-            grdResult.SubtotalPosition = 1
+            grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.BelowData
         End If
         For Each col As C1.Win.C1FlexGrid.Column In grdResult.Cols
             Try
@@ -60,7 +60,7 @@ Module modGlobalFunction
         End If
         ' When the total occupies row 1, numbering starts at row 2 so the total row gets no
         ' number.
-        If grdResult.SubtotalPosition = 0 Then
+        If grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.AboveData Then
             '맨위로
             GridNumbering2(grdResult, 2)
         Else
