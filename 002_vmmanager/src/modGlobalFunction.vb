@@ -253,7 +253,7 @@ Module modGlobalFunction
         If fg.Rows.Count > 1 Then
             For i As Integer = 1 To fg.Rows.Count - 1
                 Try
-                    fg.SetData(i, 0, CInt(i))
+                    fg.SetData(i, 0, i)
                 Catch ex As Exception
                 End Try
             Next
@@ -270,7 +270,7 @@ Module modGlobalFunction
             Try
                 For i = StartRowNumber To fg.Rows.Count - 1
                     Try
-                        fg.SetData(i, 0, CInt(intCnt))
+                        fg.SetData(i, 0, intCnt)
                         intCnt = intCnt + 1
                     Catch ex As Exception
                     End Try
@@ -341,7 +341,7 @@ Module modGlobalFunction
             n8 = Mid(Val1, 8, 1)
             n9 = Mid(Val1, 9, 1)
             n10 = Mid(Val1, 10, 1)
-            If IsNumeric(n1.ToString) AndAlso IsNumeric(n2.ToString) AndAlso IsNumeric(n3.ToString) AndAlso IsNumeric(n4.ToString) AndAlso IsNumeric(n5.ToString) AndAlso IsNumeric(n6.ToString) AndAlso IsNumeric(n7.ToString) AndAlso IsNumeric(n8.ToString) AndAlso IsNumeric(n9.ToString) AndAlso IsNumeric(n10.ToString) Then
+            If IsNumeric(n1) AndAlso IsNumeric(n2) AndAlso IsNumeric(n3) AndAlso IsNumeric(n4) AndAlso IsNumeric(n5) AndAlso IsNumeric(n6) AndAlso IsNumeric(n7) AndAlso IsNumeric(n8) AndAlso IsNumeric(n9) AndAlso IsNumeric(n10) Then
                 Try
                     ' Digits 1 to 8 are weighted 1,3,7,1,3,7,1,3, and only the last digit of each
                     ' product is kept. For example, 3*7=21 contributes 1.
