@@ -17,12 +17,10 @@ Module modCommon
         Dim iCal As DateTime = (vdt + "-01")
         Dim rtn As String = "1900-01-01 23:59:59"
         Try
-            Dim intvType As DateInterval = DateInterval.Day
-            Dim intvValue As Double = -1
             ' Next month's 1st minus one day gives the last day, including February in leap years.
             Dim oCal As DateTime = DateAdd(DateInterval.Month, 1, iCal)
 
-            oCal = DateAdd(intvType, intvValue, CDate(oCal.ToString("yyyy-MM-01")))
+            oCal = DateAdd(DateInterval.Day, -1, CDate(oCal.ToString("yyyy-MM-01")))
             rtn = oCal.ToShortDateString + " 23:59:59"
         Catch ex As Exception
 

@@ -270,8 +270,7 @@ Module modFuncDatabase
                     OleRdr.Read()
                     ' A value above Integer.MaxValue (2147483647) throws here and ends in the
                     ' Catch, which returns -1.
-                    Dim dd As Integer = OleRdr.Item("최종번호")
-                    ReturnValue = dd
+                    ReturnValue = OleRdr.Item("최종번호")
                 Case -1  '조회 에러
                     df.dListbox_add(fmMain.lstErrLog, "카드 최종 번호 조회 에러발생")
             End Select
