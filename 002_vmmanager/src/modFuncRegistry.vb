@@ -12,14 +12,14 @@ Module modFuncRegistry
             ' Control then goes to the Catch, which returns dVal without creating the key.
             Dim ParentKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(rKey1)
             Dim RegKey As Microsoft.Win32.RegistryKey = ParentKey.OpenSubKey(rKey2)
-            Dim ReturnX As String = RegKey.GetValue(sVal, Nothing)
+            Dim StoredValue As String = RegKey.GetValue(sVal, Nothing)
             RegKey.Close()
             ParentKey.Close()
-            If IsNothing(ReturnX) Then
+            If IsNothing(StoredValue) Then
                 Reg_Set_Value(rKey1, rKey2, sVal, dVal)
                 Return Registry.CurrentUser.GetValue(rKey1 & "\" & rKey2 & "\" & sVal, dVal)
             Else
-                Return ReturnX
+                Return StoredValue
             End If
         Catch ex As Exception
             df.dListbox_add(fmMain.lstErrLog, "레지스트리 오류 / 사용함수:Reg_Get_Value")
