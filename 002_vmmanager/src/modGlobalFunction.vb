@@ -40,9 +40,9 @@ Module modGlobalFunction
     Public Sub GlobalSubTotalCalc(ByRef grdResult As C1.Win.C1FlexGrid.C1FlexGrid, TotPosAbove As Boolean)
         ' Position 0 places the total above the data and 1 places it below.
         If TotPosAbove Then
-            grdResult.SubtotalPosition = 0
+            grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.AboveData
         Else
-            grdResult.SubtotalPosition = 1
+            grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.BelowData
         End If
         For Each col As C1.Win.C1FlexGrid.Column In grdResult.Cols
             Try
@@ -60,7 +60,7 @@ Module modGlobalFunction
         End If
         ' When the total occupies row 1, numbering starts at row 2 so the total row gets no
         ' number.
-        If grdResult.SubtotalPosition = 0 Then
+        If grdResult.SubtotalPosition = C1.Win.C1FlexGrid.SubtotalPositionEnum.AboveData Then
             '맨위로
             GridNumbering2(grdResult, 2)
         Else
@@ -253,7 +253,7 @@ Module modGlobalFunction
         If fg.Rows.Count > 1 Then
             For i As Integer = 1 To fg.Rows.Count - 1
                 Try
-                    fg.SetData(i, 0, CInt(i))
+                    fg.SetData(i, 0, i)
                 Catch ex As Exception
                 End Try
             Next
@@ -270,7 +270,7 @@ Module modGlobalFunction
             Try
                 For i = StartRowNumber To fg.Rows.Count - 1
                     Try
-                        fg.SetData(i, 0, CInt(intCnt))
+                        fg.SetData(i, 0, intCnt)
                         intCnt = intCnt + 1
                     Catch ex As Exception
                     End Try
@@ -341,7 +341,7 @@ Module modGlobalFunction
             n8 = Mid(Val1, 8, 1)
             n9 = Mid(Val1, 9, 1)
             n10 = Mid(Val1, 10, 1)
-            If IsNumeric(n1.ToString) AndAlso IsNumeric(n2.ToString) AndAlso IsNumeric(n3.ToString) AndAlso IsNumeric(n4.ToString) AndAlso IsNumeric(n5.ToString) AndAlso IsNumeric(n6.ToString) AndAlso IsNumeric(n7.ToString) AndAlso IsNumeric(n8.ToString) AndAlso IsNumeric(n9.ToString) AndAlso IsNumeric(n10.ToString) Then
+            If IsNumeric(n1) AndAlso IsNumeric(n2) AndAlso IsNumeric(n3) AndAlso IsNumeric(n4) AndAlso IsNumeric(n5) AndAlso IsNumeric(n6) AndAlso IsNumeric(n7) AndAlso IsNumeric(n8) AndAlso IsNumeric(n9) AndAlso IsNumeric(n10) Then
                 Try
                     ' Digits 1 to 8 are weighted 1,3,7,1,3,7,1,3, and only the last digit of each
                     ' product is kept. For example, 3*7=21 contributes 1.
