@@ -139,11 +139,11 @@ Public Class fm출고전표
         End Try
         Return OK
     End Function
-    Private Sub txtClientName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub txtEmpName_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txtEmpName.GotFocus, txtSlipMemo1.GotFocus
         txtBoxGotFocusColor(sender, e)
     End Sub
-    Private Sub txtClientName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
+    Private Sub txtEmpName_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) _
         Handles txtEmpName.KeyPress, dtSlipDate.KeyPress
         ' Enter is swallowed: from the manager box it jumps to 품목명 in the grid, from the date to the next control.
         If e.KeyChar = ChrW(Keys.Return) Then
@@ -282,7 +282,7 @@ Public Class fm출고전표
             End If
         End If
     End Sub
-    Private Sub txtClientName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub txtEmpName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txtSlipMemo1.Enter, txtEmpName.Enter
         StartEditValue = CType(sender, TextBox).Text
 
@@ -290,7 +290,7 @@ Public Class fm출고전표
     Private Sub fGrid_StartEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fGrid.StartEdit
         StartEditValue = Convert.ToString(fGrid(e.Row, e.Col))
     End Sub
-    Private Sub txtClientName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
+    Private Sub txtEmpName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) _
         Handles txtSlipMemo1.Validating, txtEmpName.Validating
         Dim ThisTextBoxName As String
         ThisTextBoxName = CType(sender, Control).Name
@@ -966,7 +966,7 @@ readerror:
         If fGrid.Col < fGrid.Cols("품목명").Index Then fGrid.Col = fGrid.Cols("품목명").Index
     End Sub
 
-    Private Sub txtClientName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub txtEmpName_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles txtSlipMemo1.LostFocus, txtEmpName.LostFocus
         txtBoxLostFocusColor(sender, e)
     End Sub
