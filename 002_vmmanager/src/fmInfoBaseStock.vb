@@ -9,7 +9,7 @@ Public Class fm기초재고등록관리
         Me.Dispose()
     End Sub
 
-    Private Sub fmInfoBaseGdsStock_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub fmInfoBaseStock_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
 
         Me.Dispose()
 

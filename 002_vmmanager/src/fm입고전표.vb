@@ -360,7 +360,7 @@ Public Class fm입고전표
     ''' KeyPreview is on, so these shortcuts reach the form before the focused control. F5 and F9
     ''' act only while their buttons are enabled.
     ''' </summary>
-    Private Sub fmSlipMech_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub fm입고전표_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F3
                 btnNew_Click(sender, e)
@@ -478,7 +478,7 @@ Public Class fm입고전표
     ''' <summary>
     ''' Every close asks for confirmation, including the one from btnExit.
     ''' </summary>
-    Private Sub fmSlipMeip_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub fm입고전표_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If MessageBox.Show(Me.Text & " 입력창을 닫으시겠습니까?", "창 닫기 확인", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.OK Then
             e.Cancel = False
@@ -619,7 +619,7 @@ Public Class fm입고전표
 
     End Sub
 
-    Private Sub fmSlipBuyOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub fm입고전표_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ReloadDailyLIst()
 

@@ -334,7 +334,7 @@ Public Class fm출고전표
     ''' <summary>
     ''' KeyPreview is on, so these shortcuts reach the form before the focused control.
     ''' </summary>
-    Private Sub fmSlipMech_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub fm출고전표_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
             Case Keys.F3
                 btnNew_Click(sender, e)
@@ -446,7 +446,7 @@ Public Class fm출고전표
         End If
         Exit Sub
     End Sub
-    Private Sub fmSlipMeip_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) _
+    Private Sub fm출고전표_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) _
         Handles Me.FormClosing
         ' The default is Cancel, and answering Cancel keeps the form open.
         If MessageBox.Show(Me.Text & " 입력창을 닫으시겠습니까?",
@@ -596,7 +596,7 @@ Public Class fm출고전표
             End Try
         End Try
     End Sub
-    Private Sub fmSlipBuyOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub fm출고전표_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                                                                                 Handles MyBase.Load
         ReloadDailyLIst()
         fGridDayList.BringToFront()
